@@ -23,7 +23,7 @@ Partial Public Class Plugin_Editor
                     ' The image is keyed by the ini file name, the same key passed as imageKey to
                     ' Items.Add below. The path is relative, so it resolves against the current
                     ' directory, not StartupPath.
-                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile("Plugins\" + pictureName))
+                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile("Plugins/" + pictureName))
 
                     Dim lvi1 As New ListViewItem
 
@@ -46,7 +46,7 @@ Partial Public Class Plugin_Editor
                 ' With a filter, only file names containing the TextBox10 text are listed.
                 If InStr(objFileInfo.Name, ".ini") > 0 And InStr(objFileInfo.Name, TextBox10.Text) > 0 Then
                     Dim pictureName As String = objFileInfo.Name.Replace(".ini", "") + ".png"
-                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile("Plugins\" + pictureName))
+                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile("Plugins/" + pictureName))
 
                     Dim lvi1 As New ListViewItem
 
@@ -121,7 +121,7 @@ Partial Public Class Plugin_Editor
             objWriter.Close()
 
             ' PictureBox5 is filled only by Button4, so an icon must have been picked first.
-            PictureBox5.Image.Save(Application.StartupPath + "\Plugins\" + TextBox1.Text + ".png", System.Drawing.Imaging.ImageFormat.Png)
+            PictureBox5.Image.Save(Application.StartupPath + "/Plugins/" + TextBox1.Text + ".png", System.Drawing.Imaging.ImageFormat.Png)
         Else
             MsgBox("File Already Exist", MsgBoxStyle.Exclamation)
             Exit Sub
@@ -142,7 +142,7 @@ Partial Public Class Plugin_Editor
                 selectedItem.Text = text
 
                 Label11.Text = net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath + "\Plugins\" + selectedItem.Text + ".ini", "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath + "\Plugins\" + selectedItem.Text + ".ini", "")
-                PictureBox2.Image = Image.FromFile(Application.StartupPath + "\Plugins\" + selectedItem.Text + ".png")
+                PictureBox2.Image = Image.FromFile(Application.StartupPath + "/Plugins/" + selectedItem.Text + ".png")
             End If
         Next
     End Sub

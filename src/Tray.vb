@@ -213,15 +213,15 @@ Public Class Tray
 
             Try
                 Me.ContextMenuStrip1.Items.Clear()
-                Me.ContextMenuStrip1.Items.Add(getTranslation("25"), Image.FromFile(Application.StartupPath & "\Images\minus.png"), AddressOf exitTRAY)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("25"), Image.FromFile(Application.StartupPath & "/Images/minus.png"), AddressOf exitTRAY)
                 If Not bProVersion Then
-                    Me.ContextMenuStrip1.Items.Add(getTranslation("26"), Image.FromFile(Application.StartupPath & "\Images\wipe.png"), AddressOf registerPRO)
+                    Me.ContextMenuStrip1.Items.Add(getTranslation("26"), Image.FromFile(Application.StartupPath & "/Images/wipe.png"), AddressOf registerPRO)
                 End If
-                Me.ContextMenuStrip1.Items.Add(getTranslation("29"), Image.FromFile(Application.StartupPath & "\Images\shutdown.png"), AddressOf cleanAllandShutDown)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("29"), Image.FromFile(Application.StartupPath & "/Images/shutdown.png"), AddressOf cleanAllandShutDown)
                 Me.ContextMenuStrip1.Items.Add("-")
-                Me.ContextMenuStrip1.Items.Add(getTranslation("36"), Image.FromFile(Application.StartupPath & "\Images\info.png"), AddressOf recalcALL)
-                Me.ContextMenuStrip1.Items.Add(getTranslation("35"), Image.FromFile(Application.StartupPath & "\Images\bin.png"), AddressOf cleanAll)
-                Me.ContextMenuStrip1.Items.Add(softwareTitle & proPRI, Image.FromFile(Application.StartupPath & "\Images\wipe.png"), AddressOf RunWIPE)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("36"), Image.FromFile(Application.StartupPath & "/Images/info.png"), AddressOf recalcALL)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("35"), Image.FromFile(Application.StartupPath & "/Images/bin.png"), AddressOf cleanAll)
+                Me.ContextMenuStrip1.Items.Add(softwareTitle & proPRI, Image.FromFile(Application.StartupPath & "/Images/wipe.png"), AddressOf RunWIPE)
                 Me.NotifyIcon1.ContextMenuStrip = Me.ContextMenuStrip1
             Catch ex As Exception
             End Try
@@ -231,11 +231,11 @@ Public Class Tray
 
         Try
             Me.ContextMenuStrip1.Items.Clear()
-            Me.ContextMenuStrip1.Items.Add(getTranslation("25"), Image.FromFile(Application.StartupPath & "\Images\minus.png"), AddressOf exitTRAY)
+            Me.ContextMenuStrip1.Items.Add(getTranslation("25"), Image.FromFile(Application.StartupPath & "/Images/minus.png"), AddressOf exitTRAY)
             If Not PRO_isItPro() Then
-                Me.ContextMenuStrip1.Items.Add(getTranslation("26"), Image.FromFile(Application.StartupPath & "\Images\wipe.png"), AddressOf registerPRO)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("26"), Image.FromFile(Application.StartupPath & "/Images/wipe.png"), AddressOf registerPRO)
             End If
-            Me.ContextMenuStrip1.Items.Add(getTranslation("27"), Image.FromFile(Application.StartupPath & "\Images\refresh.png"), AddressOf check4updates)
+            Me.ContextMenuStrip1.Items.Add(getTranslation("27"), Image.FromFile(Application.StartupPath & "/Images/refresh.png"), AddressOf check4updates)
         Catch ex As Exception
 
         End Try
@@ -255,7 +255,7 @@ Public Class Tray
 
                 Dim autoCleanImage As Image = Nothing
                 Try
-                    autoCleanImage = Image.FromFile(Application.StartupPath & "\Images\applications.png")
+                    autoCleanImage = Image.FromFile(Application.StartupPath & "/Images/applications.png")
                 Catch ex As Exception
                 End Try
 
@@ -285,7 +285,7 @@ Public Class Tray
         '===============================================================================================
 
         Try
-            Me.ContextMenuStrip1.Items.Add(getTranslation("29"), Image.FromFile(Application.StartupPath & "\Images\shutdown.png"), AddressOf cleanAllandShutDown)
+            Me.ContextMenuStrip1.Items.Add(getTranslation("29"), Image.FromFile(Application.StartupPath & "/Images/shutdown.png"), AddressOf cleanAllandShutDown)
             Me.ContextMenuStrip1.Items.Add("-")
         Catch ex As Exception
         End Try
@@ -319,7 +319,7 @@ Public Class Tray
                     Dim progImage As Image = Nothing
 
                     Try
-                        progImage = Image.FromFile(Application.StartupPath & "\Plugins\" & pluginFileName.Replace(".ini", ".png"))
+                        progImage = Image.FromFile(Application.StartupPath & "/Plugins/" & pluginFileName.Replace(".ini", ".png"))
                     Catch ex As Exception
 
                     End Try
@@ -418,7 +418,7 @@ Public Class Tray
                             End If
 
                             Try
-                                progMenu.DropDownItems.Add(Replace(GetTranslation("34"), "1%", progTitle), Image.FromFile(Application.StartupPath & "\Images\info.png"))
+                                progMenu.DropDownItems.Add(Replace(GetTranslation("34"), "1%", progTitle), Image.FromFile(Application.StartupPath & "/Images/info.png"))
                                 progMenu.DropDownItems(progMenu.DropDownItems.Count - 1).Tag = "calcul" & pluginFileName
                             Catch ex As Exception
                             End Try
@@ -448,12 +448,12 @@ Public Class Tray
             If shouldWeShowMenu > 0 Then
 
                 Me.ContextMenuStrip1.Items.Add("-")
-                Me.ContextMenuStrip1.Items.Add(getTranslation("36"), Image.FromFile(Application.StartupPath & "\Images\info.png"), AddressOf recalcALL)
-                Me.ContextMenuStrip1.Items.Add(getTranslation("35"), Image.FromFile(Application.StartupPath & "\Images\bin.png"), AddressOf cleanAll)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("36"), Image.FromFile(Application.StartupPath & "/Images/info.png"), AddressOf recalcALL)
+                Me.ContextMenuStrip1.Items.Add(getTranslation("35"), Image.FromFile(Application.StartupPath & "/Images/bin.png"), AddressOf cleanAll)
 
             End If
 
-            Me.ContextMenuStrip1.Items.Add(softwareTitle & proPRI, Image.FromFile(Application.StartupPath & "\Images\wipe.png"), AddressOf RunWIPE)
+            Me.ContextMenuStrip1.Items.Add(softwareTitle & proPRI, Image.FromFile(Application.StartupPath & "/Images/wipe.png"), AddressOf RunWIPE)
 
         Catch ex As Exception
         End Try

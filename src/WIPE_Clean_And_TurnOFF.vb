@@ -114,7 +114,7 @@ Partial Public Class WIPE_Clean_And_TurnOFF
         Label2.Text = ""
         Label1.Text = ""
         Button1.Text = net2common.getTranslation("4")
-        PictureBox1.Image = Image.FromFile(Application.StartupPath + "\loading.gif")
+        PictureBox1.Image = Image.FromFile(Application.StartupPath + "/loading.gif")
     End Sub
 
     Private Sub refresher_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles refresher.Tick

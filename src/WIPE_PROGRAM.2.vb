@@ -13,7 +13,7 @@ Partial Public Class WIPE_PROGRAM
             Me.BackgroundImageLayout = ImageLayout.None
             Me.BackgroundImage = Nothing
             startupDefault.BackgroundImageLayout = ImageLayout.None
-            startupDefault.BackgroundImage = Image.FromFile(Application.StartupPath & "\background.jpg")
+            startupDefault.BackgroundImage = Image.FromFile(Application.StartupPath & "/background.jpg")
         Catch ex As Exception
             ehrrRecord("WP1")
         End Try
@@ -205,15 +205,15 @@ checklastone:
 
 
         ' Image.FromFile raises if a file is absent, and no Try surrounds these loads.
-        startupDefault.BackgroundImage = Image.FromFile(Application.StartupPath & "\background.jpg")
-        PictureBox1.Image = Image.FromFile(Application.StartupPath & "\loading.gif")
+        startupDefault.BackgroundImage = Image.FromFile(Application.StartupPath & "/background.jpg")
+        PictureBox1.Image = Image.FromFile(Application.StartupPath & "/loading.gif")
 
-        mainWindow.BackgroundImage = Image.FromFile(Application.StartupPath & "\background4all.jpg")
-        Preferences.BackgroundImage = Image.FromFile(Application.StartupPath & "\background4all.jpg")
-        tracksViewer.BackgroundImage = Image.FromFile(Application.StartupPath & "\background4all.jpg")
-        cleaningPorgress.BackgroundImage = Image.FromFile(Application.StartupPath & "\background4all.jpg")
-        solutionsProblems.BackgroundImage = Image.FromFile(Application.StartupPath & "\background4all.jpg")
-        megaList.BackgroundImage = Image.FromFile(Application.StartupPath & "\background4all.jpg")
+        mainWindow.BackgroundImage = Image.FromFile(Application.StartupPath & "/background4all.jpg")
+        Preferences.BackgroundImage = Image.FromFile(Application.StartupPath & "/background4all.jpg")
+        tracksViewer.BackgroundImage = Image.FromFile(Application.StartupPath & "/background4all.jpg")
+        cleaningPorgress.BackgroundImage = Image.FromFile(Application.StartupPath & "/background4all.jpg")
+        solutionsProblems.BackgroundImage = Image.FromFile(Application.StartupPath & "/background4all.jpg")
+        megaList.BackgroundImage = Image.FromFile(Application.StartupPath & "/background4all.jpg")
 
     End Sub
 

@@ -31,13 +31,13 @@ Partial Public Class WIPE_PROGRAM
                     MYPIC = mainWindow.Controls.Item("effected" & z)
                     ' Image.FromFile keeps the .png locked while the image is in use. The icon
                     ' file is the plugin file name with ".ini" replaced by ".png".
-                    MYPIC.Image = Drawing.Image.FromFile(Application.StartupPath & "\Plugins\" & effectedPlugins(z).Replace(".ini", ".png"))
+                    MYPIC.Image = Drawing.Image.FromFile(Application.StartupPath & "/Plugins/" & effectedPlugins(z).Replace(".ini", ".png"))
                     MYPIC = Nothing
                 Else
                     Dim aMyPic As New PictureBox
                     With aMyPic
                         .Name = "effected" & z
-                        .Image = Drawing.Image.FromFile(Application.StartupPath & "\Plugins\" & effectedPlugins(z).Replace(".ini", ".png"))
+                        .Image = Drawing.Image.FromFile(Application.StartupPath & "/Plugins/" & effectedPlugins(z).Replace(".ini", ".png"))
                         .Location = New Point(leftMargin, topMargin)
                         .Size = New Size(32, 32)
                     End With
@@ -133,7 +133,7 @@ Partial Public Class WIPE_PROGRAM
             ' the program checkbox, the options link and its 15 px. The item rows below are still
             ' built.
             Try
-                Dim Program_Image As Image = Drawing.Image.FromFile(Application.StartupPath & "\Plugins\" & detectedProgID.Replace(".ini", ".png"))
+                Dim Program_Image As Image = Drawing.Image.FromFile(Application.StartupPath & "/Plugins/" & detectedProgID.Replace(".ini", ".png"))
                 Dim myPicBox As New PictureBox
                 With myPicBox
                     .Size = New Size(32, 32)

@@ -499,7 +499,7 @@ Partial Public Class WIPE_PROGRAM
         Label20.Text = ListBox3.SelectedItem
         ' The picture path is the ListBox1 name plus ".png". For example, "foo.ini" looks for
         ' Plugins\foo.png.
-        PictureBox2.Image = Image.FromFile(Application.StartupPath & "\Plugins\" & ListBox1.Items(ListBox3.SelectedIndex) & ".png")
+        PictureBox2.Image = Image.FromFile(Application.StartupPath & "/Plugins/" & ListBox1.Items(ListBox3.SelectedIndex) & ".png")
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
