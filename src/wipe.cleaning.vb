@@ -102,8 +102,10 @@ REPEATTHEREFRESHER:
                     'the dumb way:
                     If groupbytes > 0 Then
                         myBox.Controls.Item("total" & currentGroupID).Text = FormatNumber(groupbytes.ToString, 0)
+                        addEffectedPluginIfNotAlreadyAdded(currentGroupID)
                     Else
                         myBox.Controls.Item("total" & currentGroupID).Text = ""
+                        removedEffectedPluginOnlyIfExists(currentGroupID)
                     End If
                     currentGroupID = allCalcLabelsInMegaListHELPER(i)
                     groupbytes = 0
@@ -133,8 +135,10 @@ REPEATTHEFINISH:
         Try
             If groupbytes > 0 Then
                 myBox.Controls.Item("total" & currentGroupID).Text = FormatNumber(groupbytes.ToString, 0)
+                addEffectedPluginIfNotAlreadyAdded(currentGroupID)
             Else
                 myBox.Controls.Item("total" & currentGroupID).Text = ""
+                removedEffectedPluginOnlyIfExists(currentGroupID)
             End If
 
             totalBytes.Text = FormatNumber(runningbytes.ToString, 0)
@@ -286,7 +290,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
 
         Dim groupDoneProcesses As Integer = 0
 
-        Dim grandcalledGroup As New WIPE_cleaning.MyFooCallBack(AddressOf WIPE_cleaning.myCallbackGroupFOO)
+        Dim grandcalledGroup As New WIPE_cleaning.MyFooCallBack(AddressOf cleaningGlobalTracksCompleted)
         ' A fresh group ID is made for each run. cleaningRefresher and
         ' cleaningGlobalTracksCompleted find the run's byte count by this ID.
         cleaningGroupId = WIPE_cleaning.createGroupID()
