@@ -136,7 +136,7 @@ REPEATTHEFINISH:
             If groupbytes > 0 Then
                 myBox.Controls.Item("total" & currentGroupID).Text = FormatNumber(groupbytes.ToString, 0)
                 addEffectedPluginIfNotAlreadyAdded(currentGroupID)
-            Else
+            ElseIf Len(currentGroupID) > 0 Then 'no label was listed, so there is no last group
                 myBox.Controls.Item("total" & currentGroupID).Text = ""
                 removedEffectedPluginOnlyIfExists(currentGroupID)
             End If
@@ -384,7 +384,8 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
                     Exit For
                 End If
             Next
-            If Button8.Visible = False Then
+            ' Button8_Click hides the stop button, so a visible one means the run was not cancelled.
+            If Button8.Visible Then
                 systemCleaningStatus.Text = getTranslation("111") 'All the selected cleaning tasks were competed successfully
             Else
                 systemCleaningStatus.Text = getTranslation("105") 'The operation has been cancelled
