@@ -32,7 +32,10 @@ Public Module WipeStart
             End Try
         End If
 
-        If mode = "tray" Then System.IO.File.WriteAllText(appSettsFolder & "\tray.pid", Process.GetCurrentProcess().Id.ToString)
+        If mode = "tray" Then
+            Dim agent As Process = Process.GetCurrentProcess()
+            System.IO.File.WriteAllText(appSettsFolder & "\tray.pid", agent.Id & " " & agent.StartTime.Ticks)
+        End If
         Application.Run(startForm(mode))
     End Sub
 
@@ -51,16 +54,15 @@ Public Module WipeStart
     End Function
 
     ''' <summary>
-    ''' True while a tray agent runs in another process: the process that tray.pid names is alive
-    ''' and runs the same program as this one.
+    ''' True while a tray agent runs in another process: the process that tray.pid names, started
+    ''' within a second of the time written beside its id, is alive.
     ''' </summary>
     Public Function isTrayAgentRunning() As Boolean
         Try
-            Dim pid As Integer = CInt(System.IO.File.ReadAllText(appSettsFolder & "\tray.pid"))
-            Dim current As Process = Process.GetCurrentProcess()
-            If pid = current.Id Then Return False
-            Dim agent As Process = Process.GetProcessById(pid)
-            Return Not agent.HasExited And agent.ProcessName = current.ProcessName
+            Dim written() As String = Split(System.IO.File.ReadAllText(appSettsFolder & "\tray.pid"), " ")
+            If CInt(written(0)) = Process.GetCurrentProcess().Id Then Return False
+            Dim agent As Process = Process.GetProcessById(CInt(written(0)))
+            Return Not agent.HasExited And Math.Abs(agent.StartTime.Ticks - CLng(written(1))) < TimeSpan.TicksPerSecond
         Catch ex As Exception
             Return False
         End Try
