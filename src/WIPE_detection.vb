@@ -151,8 +151,9 @@ Public Module WIPE_detection
         End If
         location = cutParameters(location)
         If Len(location) = 0 Then Return ""
-        If CheckFile(location) Then Return Path.GetDirectoryName(location)
-        Return location
+        ' An uninstaller or exe path gives its folder.
+        If CheckFolder(location) Then Return location
+        Return Path.GetDirectoryName(location)
     End Function
 
     ''' <summary>
