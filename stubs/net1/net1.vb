@@ -23,7 +23,9 @@ Module Net1
         End Select
         Dim line As String = "net1 " & asked & ": " & answer
         Console.WriteLine(line)
-        File.AppendAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "net1.log"), line & Environment.NewLine)
+        ' Wipe starts it as StartupPath\net1.exe; under Mono its folder is read with / only.
+        Dim folder As String = Path.GetDirectoryName(Reflection.Assembly.GetEntryAssembly().Location.Replace("\", "/"))
+        File.AppendAllText(Path.Combine(folder, "net1.log"), line & Environment.NewLine)
         MessageBox.Show(answer, "net1 " & asked)
     End Sub
 
