@@ -151,7 +151,7 @@ Partial Public Class Plugin_Editor
         If e.Button = Windows.Forms.MouseButtons.Right Then
             ' Uses the plugin from the last selection change, not necessarily the item under the
             ' cursor.
-            System.Diagnostics.Process.Start(net2common.ReadINI("GENERAL", "URL", Application.StartupPath + "\Plugins\" + selectedItem.Text + ".ini", ""))
+            openWithShell(net2common.ReadINI("GENERAL", "URL", Application.StartupPath + "\Plugins\" + selectedItem.Text + ".ini", ""))
         End If
     End Sub
 
@@ -507,6 +507,6 @@ Partial Public Class Plugin_Editor
 
     Private Sub Button22_Click(sender As Object, e As EventArgs) Handles Button22.Click
         ' Opens the plugin file with whatever program is associated with .ini files.
-        System.Diagnostics.Process.Start(Application.StartupPath + "\Plugins\" + selectedItem.Text + ".ini")
+        openWithShell(Application.StartupPath + "\Plugins\" + selectedItem.Text + ".ini")
     End Sub
 End Class

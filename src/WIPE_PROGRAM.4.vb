@@ -32,11 +32,11 @@ Partial Public Class WIPE_PROGRAM
 
     Private Sub LinkLabel9_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel9.LinkClicked
         ' There is no Try here, so a failure to open the browser propagates.
-        Process.Start("http://technet.microsoft.com/en-us/sysinternals/bb897443")
+        openWithShell("http://technet.microsoft.com/en-us/sysinternals/bb897443")
     End Sub
 
     Private Sub LinkLabel10_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel10.LinkClicked
-        Process.Start("http://technet.microsoft.com/en-us/sysinternals/bb897443")
+        openWithShell("http://technet.microsoft.com/en-us/sysinternals/bb897443")
     End Sub
 
     Private Sub CheckBox15_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles CheckBox15.CheckedChanged

@@ -263,6 +263,18 @@ Public Module net2common
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opens an address or a document with the program the system has for it: the shell on Windows,
+    ''' xdg-open elsewhere (Mono's Process.Start opens neither there).
+    ''' </summary>
+    Public Sub openWithShell(ByVal target As String)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then
+            Process.Start(target)
+        Else
+            Process.Start("xdg-open", """" & target.Replace("\", "/") & """")
+        End If
+    End Sub
+
     Public Function CheckFile(ByVal path As String) As Boolean
         Return System.IO.File.Exists(path)
     End Function

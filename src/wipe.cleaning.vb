@@ -544,7 +544,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
         End Try
 
         If MsgBox(getTranslation("116"), MsgBoxStyle.Information + MsgBoxStyle.YesNo) = vbYes Then
-            System.Diagnostics.Process.Start(getURL(net2appOnly.SCN, "support"))
+            openWithShell(getURL(net2appOnly.SCN, "support"))
         End If
     End Sub
     Private Sub Button19_Click(sender As System.Object, e As System.EventArgs) Handles Button19.Click ' errors
@@ -615,7 +615,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
 
     Private Sub learnMoreButton_Click(sender As System.Object, e As System.EventArgs) Handles learnMoreButton.Click
         ' The process name is used with ".exe" appended as the search term.
-        System.Diagnostics.Process.Start("https://www.google.com/search?q=" & Label16.Text & ".exe")
+        openWithShell("https://www.google.com/search?q=" & Label16.Text & ".exe")
     End Sub
     Private Sub Button5_Click(sender As System.Object, e As System.EventArgs) Handles Button5.Click 'back to main from prefpanel
         ' The tray agent is told to update its menu before the new preferences are saved.

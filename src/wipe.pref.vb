@@ -503,13 +503,13 @@ Partial Public Class WIPE_PROGRAM
     End Sub
 
     Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
-        ' The link text is passed to Process.Start, so the shell opens it with the default
+        ' The link text is opened by the shell with its default
         ' handler.
-        System.Diagnostics.Process.Start(LinkLabel1.Text)
+        openWithShell(LinkLabel1.Text)
     End Sub
 
     Private Sub LinkLabel3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel3.LinkClicked
-        System.Diagnostics.Process.Start(getURL(SCN, "site"))
+        openWithShell(getURL(SCN, "site"))
     End Sub
 
 End Class
