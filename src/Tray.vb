@@ -21,8 +21,7 @@ Public Class Tray
 
     Private Sub Tray_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Me.Width = 1
-        Me.Height = 1
+        Me.ClientSize = New Size(1, 1)
         ' The form is placed beyond the primary working area so the 1x1 window is not seen.
         Me.Left = Screen.PrimaryScreen.WorkingArea.Width + 10
         Me.Top = Screen.PrimaryScreen.WorkingArea.Height + 10
@@ -555,6 +554,7 @@ Public Class Tray
         End If
 
         ' The agent process ends here whichever answer was chosen.
+        Me.NotifyIcon1.Visible = False
         Me.Dispose()
         End
 
@@ -1016,8 +1016,7 @@ Public Class Tray
             ' tick, so it stays out of view.
             Me.Left = Screen.PrimaryScreen.WorkingArea.Width + 1
             Me.Top = 1
-            Me.Width = 1
-            Me.Height = 1
+            Me.ClientSize = New Size(1, 1)
 
             ' CLOSE-TA-NOW holds a Unix time. It is cleared before checking, so a request is used
             ' once, and a request older than 30 seconds is ignored instead of closing the agent.
@@ -1028,6 +1027,7 @@ Public Class Tray
 
                 If getUnixTime(Date.UtcNow) < Int(auc) + 30 Then
                     'ok, highly close this fucking windows before its been assimilated ok?
+                    Me.NotifyIcon1.Visible = False
                     Me.Dispose()
                     End
                 End If

@@ -72,8 +72,7 @@ Partial Public Class WIPE_Run_Once
 
     Private Sub WIPE_Run_Once_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' 1x1 and placed at the right edge of the work area, which keeps the window out of sight.
-        Me.Width = 1
-        Me.Height = 1
+        Me.ClientSize = New Size(1, 1)
         Me.Left = Screen.PrimaryScreen.WorkingArea.Width
 
         Dim app As String = ""

@@ -220,7 +220,12 @@ Public Module WIPE_cleaning
         If Not wipeTasksDB(slot).stopProcessFlag Then
             Dim bytes As Long = wipeTasksDB(slot).currentBytes
             ' After a clean the item holds no tracks.
-            WriteINI("LASTCALC", UCase(env.pluginFileName & env.pluginItemID), If(env.doDelete, "0", bytes.ToString), appSettsFolder & "\lastcalc.ini")
+            Dim estimate As String = If(env.doDelete, "0", bytes.ToString)
+            If estimate <> lastCalcRead(env.pluginFileName, env.pluginItemID) Then
+                WriteINI("LASTCALC", UCase(env.pluginFileName & env.pluginItemID), estimate, appSettsFolder & "\lastcalc.ini")
+                ' The tray agent rebuilds its menu with the new estimate.
+                saveSet("SETTINGS", "TRAY-AGENT-MENU-MUST-UPDATE", "YES")
+            End If
             If env.expressCalcLabelOnObject IsNot Nothing And Len(env.expressCalcLabelName) > 0 Then
                 SyncLock dbLock
                     finishedLabels.RemoveAll(Function(f) f.owner Is env.expressCalcLabelOnObject And f.labelName = env.expressCalcLabelName)

@@ -53,13 +53,16 @@ Public Class ProgramStartTests
     End Sub
 
     <Fact>
-    Public Sub TrayAgentStartedByWipeIsFoundRunning()
+    Public Sub TrayAgentStartedByWipeIsFoundRunningAndEndsOnRequest()
         OneCheckedItem()
         Using agent As Process = StartWipe("tray")
             Try
                 Assert.True(Pump(Function() isTrayAgentRunning(), 20000))
+                ' The close request that Preferences makes.
+                saveSet("SETTINGS", "CLOSE-TA-NOW", getUnixTime(Date.UtcNow))
+                Assert.True(agent.WaitForExit(10000))
             Finally
-                agent.Kill()
+                If Not agent.HasExited Then agent.Kill()
                 agent.WaitForExit()
             End Try
         End Using

@@ -78,6 +78,20 @@ Public Class TrayTests
     End Sub
 
     <Fact>
+    Public Sub MenuShowsTheNewEstimateAfterAnErase()
+        OnUi(Sub()
+                 Dim d As String = Nothing
+                 Using t As Tray = StartedTray(d)
+                     saveSet("SETTINGS", "SHOW-ESTIMATED-TRACKS", "YES")
+                     CallPrivate(t, "menuClick_deleteItem", "deleteT_Tray.ini1")
+                     CallPrivate(t, "NotifyIcon1_MouseClick", t.NotifyIcon1, New MouseEventArgs(MouseButtons.Right, 1, 0, 0, 0))
+                     Dim program As ToolStripMenuItem = t.ContextMenuStrip1.Items.OfType(Of ToolStripMenuItem).First(Function(i) i.Text = "Tray")
+                     Assert.Contains(getTranslation("32") & " item of tray / " & getTranslation("46"), Texts(program.DropDownItems))
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewProgramsCheckAlertsAndRebuildsTheMenu()
         OnUi(Sub()
                  Dim d As String = Nothing
