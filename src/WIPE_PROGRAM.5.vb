@@ -10,6 +10,7 @@ Partial Public Class WIPE_PROGRAM
         programStartup.Enabled = False
         curPanel = startupDefault
         moveObject(startupDefault)
+        Label1.Text = ""
 
         If getSet("SETTINGS", "DISABLE-BACKGROUND-IMAGE") = "YES" Then
             For Each p As Panel In {startupDefault, mainWindow, Preferences, tracksViewer, cleaningPorgress, solutionsProblems, megaList}
@@ -124,13 +125,13 @@ Partial Public Class WIPE_PROGRAM
     End Sub
 
     ''' <summary>
-    ''' "Never detect" of a program's options: the plugin goes into NeverDetect.txt, and an empty
-    ''' INSTALLED-MD5 makes the next start detect again without it.
+    ''' "Never detect" of a program's options: the plugin goes into NeverDetect.txt, and detection
+    ''' runs again without it, so the next start no longer lists it and lists no program as new.
     ''' </summary>
     Private Sub myBoxContextMenuStrip_ItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles myBoxContextMenuStrip.ItemClicked
         If CStr(e.ClickedItem.Tag) <> "NeverDetectThisProg" Then Exit Sub
         System.IO.File.AppendAllText(appSettsFolder & "\NeverDetect.txt", menuBTNclicked.Text & vbCrLf)
-        saveSet("SETTINGS", "INSTALLED-MD5", "")
+        analyze_installed_progs(False, Label1, ProgressBar1)
     End Sub
 
 End Class

@@ -336,13 +336,18 @@ Public Module WIPE_cleaning
     End Function
 
     ''' <summary>
-    ''' Asks (0), closes (1) or skips (2) when the program runs. False skips the item.
+    ''' Asks (0), closes (1) or skips (2) when the program runs. False skips the item. The question
+    ''' is asked on the UI thread, and only Yes closes the program.
     ''' </summary>
     Private Function closeRunningProgram(ByVal exe As String, ByVal how As Integer) As Boolean
         Dim running() As Process = Process.GetProcessesByName(Path.GetFileNameWithoutExtension(exe))
         If running.Length = 0 Then Return True
         If how = 2 Then Return False
-        If how = 0 AndAlso MsgBox(Replace(getTranslation("161"), "1%", exe), MsgBoxStyle.Question + MsgBoxStyle.YesNo, softwareTitle) = MsgBoxResult.No Then Return False
+        If how = 0 Then
+            Dim ask As Func(Of MsgBoxResult) = Function() MsgBox(Replace(getTranslation("161"), "1%", exe), MsgBoxStyle.Question + MsgBoxStyle.YesNo, softwareTitle)
+            Dim ui As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault()
+            If If(ui IsNot Nothing AndAlso ui.InvokeRequired, ui.Invoke(ask), ask()) <> MsgBoxResult.Yes Then Return False
+        End If
         For Each p As Process In running
             Try
                 p.CloseMainWindow()
@@ -405,15 +410,28 @@ Public Module WIPE_cleaning
 
     ''' <summary>
     ''' Removes the lines from startLine to endLine, both included, or, with anyOf, every line that
-    ''' holds one of its |-separated strings.
+    ''' holds one of its |-separated strings. The file keeps its encoding and byte order mark, and
+    ''' the lines that stay keep their bytes.
     ''' </summary>
     Private Sub cleanFileLines(ByVal slot As Integer, ByVal file As String, ByVal startLine As String, ByVal endLine As String, ByVal anyOf As String)
         If Not CheckFile(file) Then Exit Sub
         Dim env As taskEnviroment = wipeTasksDB(slot).env
         Try
+            ' A byte order mark gives the encoding; without one the file is UTF-8 when it reads as
+            ' such, else single-byte, which Latin-1 reads and writes back byte for byte.
+            Dim enc As Encoding = New UTF8Encoding(False, True), text As String
+            Try
+                Using r As New StreamReader(file, enc, True)
+                    text = r.ReadToEnd()
+                    enc = r.CurrentEncoding
+                End Using
+            Catch ex As DecoderFallbackException
+                enc = Encoding.GetEncoding(28591)
+                text = System.IO.File.ReadAllText(file, enc)
+            End Try
             Dim kept As New StringBuilder, removed As New StringBuilder
             Dim inside As Boolean = False
-            For Each line As String In Regex.Split(System.IO.File.ReadAllText(file), "(?<=\n)")
+            For Each line As String In Regex.Split(text, "(?<=\n)")
                 Dim bare As String = line.TrimEnd(ChrW(13), ChrW(10)).Trim()
                 Dim remove As Boolean = False
                 If Len(anyOf) > 0 Then
@@ -430,8 +448,8 @@ Public Module WIPE_cleaning
                 If remove Then removed.Append(line) Else kept.Append(line)
             Next
             If removed.Length = 0 Then Exit Sub
-            If env.doDelete Then System.IO.File.WriteAllText(file, kept.ToString())
-            addBytes(slot, Encoding.UTF8.GetByteCount(removed.ToString()))
+            If env.doDelete Then System.IO.File.WriteAllText(file, kept.ToString(), enc)
+            addBytes(slot, enc.GetByteCount(removed.ToString()))
             addLine(env.ListBox_OK, file)
         Catch ex As Exception
             addLine(env.ListBox_ERR, file & ": " & ex.Message)

@@ -522,6 +522,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
         Try
             ' The report on the desktop is overwritten, not appended. When writing fails, the code
             ' is logged and the support prompt below still appears.
+            System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
             Dim SW As New System.IO.StreamWriter(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory) & "\" & softwareTitle & " error report.txt", False)
             SW.WriteLine(" ")
             SW.WriteLine("************************** " & UCase(softwareTitle) & " ERROR REPORT **************************")
@@ -571,7 +572,11 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
 
         taskManItems.Items.Clear()
         For Each proc As Process In Process.GetProcesses()
-            taskManItems.Items.Add(proc.ProcessName)
+            Try
+                taskManItems.Items.Add(proc.ProcessName)
+            Catch ex As InvalidOperationException
+                ' The process ended after the list was taken.
+            End Try
         Next
     End Sub
 

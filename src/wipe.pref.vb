@@ -66,6 +66,7 @@ Partial Public Class WIPE_PROGRAM
             If WIPE.isTrayAgentRunning = True Then saveSet("SETTINGS", "CLOSE-TA-NOW", getUnixTime(DateTime.UtcNow))
         End If
 
+        If CheckBox2.Checked Or CheckBox7.Checked Then System.IO.Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.Desktop))
         If CheckBox2.Checked = True Then
             createAppShortcut(Environment.GetFolderPath(Environment.SpecialFolder.Desktop) & "\" & "Wipe.lnk", Application.StartupPath, "wipe.exe", "program")
         Else

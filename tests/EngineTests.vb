@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Text
 Imports Microsoft.Win32
 
 ''' <summary>
@@ -56,6 +57,20 @@ Public Class EngineTests
         Assert.False(File.Exists(d & "/rec/sub/b.log"))
         Assert.True(File.Exists(d & "/rec/a.txt"))
         Assert.Equal(0L, Clean("T_Files"))
+    End Sub
+
+    <Fact>
+    Public Sub CleanedLinesLeaveTheOthersAndTheEncodingAsTheyWere()
+        Fresh()
+        Dim d As String = TempFolder()
+        Dim singleByte As Encoding = Encoding.GetEncoding(1252)
+        File.WriteAllBytes(d & "/ansi.txt", singleByte.GetBytes("keep Caf" & ChrW(233) & vbCrLf & "secret 1" & vbCrLf & "keep 2" & vbCrLf))
+        File.WriteAllText(d & "/wide.txt", "keep " & ChrW(233) & vbCrLf & "secret 2" & vbCrLf, Encoding.Unicode)
+        MakeInstalledPlugin("T_Enc", "Enc", "CLEAN FILE LINE;" & d & "\ansi.txt;secret", "CLEAN FILE LINE;" & d & "\wide.txt;secret")
+
+        Assert.Equal(CLng(Len("secret 1" & vbCrLf) + 2 * Len("secret 2" & vbCrLf)), Clean("T_Enc"))
+        Assert.Equal(singleByte.GetBytes("keep Caf" & ChrW(233) & vbCrLf & "keep 2" & vbCrLf), File.ReadAllBytes(d & "/ansi.txt"))
+        Assert.Equal(Encoding.Unicode.GetPreamble().Concat(Encoding.Unicode.GetBytes("keep " & ChrW(233) & vbCrLf)).ToArray(), File.ReadAllBytes(d & "/wide.txt"))
     End Sub
 
     <Fact>
@@ -177,12 +192,14 @@ Public Class EngineTests
         Fresh()
         Dim d As String = TempFolder()
         File.WriteAllText(d & "/a.txt", "12345")
-        MakePlugin("T_Run", "[GENERAL]", "TITLE=Run", "CLOSEEXE=sleep.exe", "[ITEMS]", "TOTAL-COUNT=1", "[ITEM1]", "ENG-TITLE=History", "ACTIONS-COUNT=1", "ACTION-1-DO=DELETE FILE", "ACTION-1-PARAM1=" & d & "\a.txt")
-        Using sleeper As Process = Process.Start("sleep", "60"), err As New TextBox With {.Multiline = True}
+        ' The running program is a copy of sleep under a name that only this test uses.
+        File.Copy("/bin/sleep", d & "/wipetestsleep")
+        MakePlugin("T_Run", "[GENERAL]", "TITLE=Run", "CLOSEEXE=wipetestsleep.exe", "[ITEMS]", "TOTAL-COUNT=1", "[ITEM1]", "ENG-TITLE=History", "ACTIONS-COUNT=1", "ACTION-1-DO=DELETE FILE", "ACTION-1-PARAM1=" & d & "\a.txt")
+        Using sleeper As Process = Process.Start(d & "/wipetestsleep", "60"), err As New TextBox With {.Multiline = True}
             Try
                 Assert.Equal(0L, wipeTasksDB(RunItem("T_Run", 1, True, Nothing, err)).currentBytes)
                 Assert.True(File.Exists(d & "/a.txt"))
-                Assert.Contains("sleep.exe is running", err.Text)
+                Assert.Contains("wipetestsleep.exe is running", err.Text)
             Finally
                 sleeper.Kill()
             End Try

@@ -104,7 +104,9 @@ Public Class MainWindowTests
     <Fact>
     Public Sub NeverDetectDropsTheProgramAtTheNextStart()
         OnUi(Sub()
-                 OneProgram(True)
+                 OneProgram(False)
+                 MakeInstalledPlugin("T_Other", "Other", "NOTHING")
+                 analyze_installed_progs(False, New Label, New ProgressBar)
                  Using w As WIPE_PROGRAM = Started()
                      w.Button2.PerformClick()
                      CallPrivate(w, "PluginOptionsClicked", w.myBox.Controls("progmenuT_Main.ini"), EventArgs.Empty)
@@ -115,8 +117,11 @@ Public Class MainWindowTests
                  End Using
                  Assert.Contains("T_Main.ini", File.ReadAllText(appSettsFolder & "\NeverDetect.txt"))
                  Using w As WIPE_PROGRAM = Started()
-                     Assert.Equal("0", ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini"))
+                     ' The program that stays is not listed as new.
+                     Assert.True(Shown(w.mainWindow))
+                     Assert.Equal("1", ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini"))
                      Assert.False(w.myBox.Controls.ContainsKey("chkT_Main.ini1"))
+                     Assert.True(w.myBox.Controls.ContainsKey("chkT_Other.ini1"))
                  End Using
              End Sub)
     End Sub
@@ -128,7 +133,7 @@ Public Class MainWindowTests
                  MakePlugin("T_Bad", "[GENERAL]", "TITLE=Bad", "[DETECTION]", "ALWAYS-INSTALLED-ON=" & OsVersion(), "[ITEMS]", "TOTAL-COUNT=1", "[ITEM1]", "ENG-TITLE=Odd", "ACTIONS-COUNT=1", "ACTION-1-DO=SPECIAL ACTION", "ACTION-1-PARAM1=REBOOT-MODEM")
                  analyze_installed_progs(False, New Label, New ProgressBar)
                  Dim desktop As String = Environment.GetFolderPath(Environment.SpecialFolder.Desktop)
-                 Directory.CreateDirectory(desktop)
+                 If Directory.Exists(desktop) Then Directory.Delete(desktop, True)
                  Using w As WIPE_PROGRAM = Started()
                      w.Button3.PerformClick()
                      Assert.True(Pump(Function() w.systemCleaningStatus.Text = getTranslation("111")))
