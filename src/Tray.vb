@@ -25,6 +25,8 @@ Public Class Tray
         ' The form is placed beyond the primary working area so the 1x1 window is not seen.
         Me.Left = Screen.PrimaryScreen.WorkingArea.Width + 10
         Me.Top = Screen.PrimaryScreen.WorkingArea.Height + 10
+        ' A window manager keeps a shown window on the screen, so the form is hidden once shown.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
         Me.Icon = My.Resources.TrayAgentIcon
 

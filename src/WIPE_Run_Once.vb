@@ -74,6 +74,8 @@ Partial Public Class WIPE_Run_Once
         ' 1x1 and placed at the right edge of the work area, which keeps the window out of sight.
         Me.ClientSize = New Size(1, 1)
         Me.Left = Screen.PrimaryScreen.WorkingArea.Width
+        ' A window manager keeps a shown window on the screen, so the form is hidden once shown.
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
         Dim app As String = ""
         If PRO_isItPro() Then

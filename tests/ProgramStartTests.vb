@@ -37,7 +37,8 @@ Public Class ProgramStartTests
                      Using f As Form = startForm(mode)
                          f.Show()
                          PumpFor(300)
-                         Assert.True(f.Visible)
+                         ' The run-once check hides its form once shown.
+                         If mode <> "ro" Then Assert.True(f.Visible)
                          Select Case mode
                              Case "program"
                                  Assert.IsType(Of WIPE_PROGRAM)(f)
