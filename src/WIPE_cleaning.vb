@@ -211,17 +211,18 @@ Public Module WIPE_cleaning
 
     Private Sub runTask(ByVal slot As Integer)
         Dim env As taskEnviroment = wipeTasksDB(slot).env
+        Dim cleaned As Boolean = True
         Try
-            cleanItem(slot, env)
+            cleaned = cleanItem(slot, env)
         Catch ex As Exception
             addLine(env.ListBox_ERR, env.pluginFileName & " " & env.pluginItemID & ": " & ex.Message)
             ehrrRecord("CLN1")
         End Try
         If Not wipeTasksDB(slot).stopProcessFlag Then
             Dim bytes As Long = wipeTasksDB(slot).currentBytes
-            ' After a clean the item holds no tracks.
+            ' After a clean the item holds no tracks; a skipped item keeps the estimate it had.
             Dim estimate As String = If(env.doDelete, "0", bytes.ToString)
-            If estimate <> lastCalcRead(env.pluginFileName, env.pluginItemID) Then
+            If cleaned And estimate <> lastCalcRead(env.pluginFileName, env.pluginItemID) Then
                 WriteINI("LASTCALC", UCase(env.pluginFileName & env.pluginItemID), estimate, appSettsFolder & "\lastcalc.ini")
                 ' The tray agent rebuilds its menu with the new estimate.
                 saveSet("SETTINGS", "TRAY-AGENT-MENU-MUST-UPDATE", "YES")
@@ -260,7 +261,10 @@ Public Module WIPE_cleaning
 
 #Region "Actions"
 
-    Private Sub cleanItem(ByVal slot As Integer, ByVal env As taskEnviroment)
+    ''' <summary>
+    ''' Runs the item's actions; False when it was skipped because its program runs.
+    ''' </summary>
+    Private Function cleanItem(ByVal slot As Integer, ByVal env As taskEnviroment) As Boolean
         Dim plugin As String = Application.StartupPath & "\Plugins\" & env.pluginFileName
         Dim section As String = "ITEM" & env.pluginItemID
 
@@ -268,7 +272,7 @@ Public Module WIPE_cleaning
             Dim closeExe As String = ReadINI("GENERAL", "CLOSEEXE", plugin, "")
             If Len(closeExe) > 0 AndAlso Not closeRunningProgram(closeExe, env.howCloseRunningApps_0ask1close2skip) Then
                 addLine(env.ListBox_ERR, closeExe & " is running: " & ReadINI(section, "ENG-TITLE", plugin, "") & " was not cleaned")
-                Exit Sub
+                Return False
             End If
         End If
 
@@ -326,7 +330,8 @@ Public Module WIPE_cleaning
                     addLine(env.ListBox_ERR, "Unknown action: " & doWhat)
             End Select
         Next
-    End Sub
+        Return True
+    End Function
 
     ''' <summary>
     ''' True when text holds the string, ignoring case; an empty string is held by every text.

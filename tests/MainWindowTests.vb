@@ -157,6 +157,30 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub ItemSkippedBecauseItsProgramRunsKeepsItsEstimate()
+        OnUi(Sub()
+                 Dim d As String = OneProgram(True)
+                 ' The running program is a copy of sleep under a name that only this test uses.
+                 File.Copy("/bin/sleep", d & "/wipetestsleep")
+                 WriteINI("GENERAL", "CLOSEEXE", "wipetestsleep.exe", PluginsFolder & "/T_Main.ini")
+                 Using sleeper As Process = Process.Start(d & "/wipetestsleep", "60"), w As WIPE_PROGRAM = Started()
+                     Try
+                         Assert.True(Pump(Function() w.totalBytes.Text = "5"))
+                         Using answers As New DialogAnswerer(DialogResult.No)
+                             w.Button3.PerformClick()
+                             Assert.True(Pump(Function() w.systemCleaningStatus.Text = getTranslation("111")))
+                             Assert.Equal(1, answers.Texts.Count)
+                         End Using
+                         Assert.True(File.Exists(d & "/a.txt"))
+                         Assert.Equal("5", lastCalcRead("T_Main.ini", 1))
+                     Finally
+                         sleeper.Kill()
+                     End Try
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub StopCancelsTheCleanup()
         OnUi(Sub()
                  Fresh()
