@@ -21,21 +21,20 @@ Partial Public Class Plugin_Editor
                     ' FileNotFoundException and the listing stops at that file.
                     Dim pictureName As String = objFileInfo.Name.Replace(".ini", "") + ".png"
                     ' The image is keyed by the ini file name, the same key passed as imageKey to
-                    ' Items.Add below. The path is relative, so it resolves against the current
-                    ' directory, not StartupPath.
-                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile("Plugins/" + pictureName))
+                    ' Items.Add below.
+                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile(Application.StartupPath + "/Plugins/" + pictureName))
 
                     Dim lvi1 As New ListViewItem
 
                     lvi1 = pluginListView.Items.Add(objFileInfo.Name, objFileInfo.Name)
-                    lvi1.SubItems.Add(net2common.ReadINI("GENERAL", "TITLE", "Plugins\" + objFileInfo.Name, "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", "Plugins\" + objFileInfo.Name, ""))
+                    lvi1.SubItems.Add(net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath + "\Plugins\" + objFileInfo.Name, "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath + "\Plugins\" + objFileInfo.Name, ""))
                     ' The extra column appears only when both the section (TextBox14) and the key
                     ' (TextBox15) are filled. TextBox15 also names the column header.
-                    If Len(TextBox14.Text) > 0 And Len(TextBox15.Text) > 0 Then lvi1.SubItems.Add(net2common.ReadINI(TextBox14.Text, TextBox15.Text, "Plugins\" + objFileInfo.Name, ""))
+                    If Len(TextBox14.Text) > 0 And Len(TextBox15.Text) > 0 Then lvi1.SubItems.Add(net2common.ReadINI(TextBox14.Text, TextBox15.Text, Application.StartupPath + "\Plugins\" + objFileInfo.Name, ""))
 
                     ' Only the exact value YES counts. Groups(1) receives finished plugins and
                     ' Groups(0) all others, so the form's group order must match.
-                    If net2common.ReadINI("GENERAL", "FINISHED", "Plugins\" + objFileInfo.Name, "") = "YES" Then
+                    If net2common.ReadINI("GENERAL", "FINISHED", Application.StartupPath + "\Plugins\" + objFileInfo.Name, "") = "YES" Then
                         ' Items.Count - 1 is the item just added, the same one as lvi1.
                         pluginListView.Items(pluginListView.Items.Count - 1).Group = pluginListView.Groups(1)
                     Else
@@ -46,15 +45,15 @@ Partial Public Class Plugin_Editor
                 ' With a filter, only file names containing the TextBox10 text are listed.
                 If InStr(objFileInfo.Name, ".ini") > 0 And InStr(objFileInfo.Name, TextBox10.Text) > 0 Then
                     Dim pictureName As String = objFileInfo.Name.Replace(".ini", "") + ".png"
-                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile("Plugins/" + pictureName))
+                    ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile(Application.StartupPath + "/Plugins/" + pictureName))
 
                     Dim lvi1 As New ListViewItem
 
                     lvi1 = pluginListView.Items.Add(objFileInfo.Name, objFileInfo.Name)
-                    lvi1.SubItems.Add(net2common.ReadINI("GENERAL", "TITLE", "Plugins\" + objFileInfo.Name, "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", "Plugins\" + objFileInfo.Name, ""))
-                    If Len(TextBox14.Text) > 0 And Len(TextBox15.Text) > 0 Then lvi1.SubItems.Add(net2common.ReadINI(TextBox14.Text, TextBox15.Text, "Plugins\" + objFileInfo.Name, ""))
+                    lvi1.SubItems.Add(net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath + "\Plugins\" + objFileInfo.Name, "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath + "\Plugins\" + objFileInfo.Name, ""))
+                    If Len(TextBox14.Text) > 0 And Len(TextBox15.Text) > 0 Then lvi1.SubItems.Add(net2common.ReadINI(TextBox14.Text, TextBox15.Text, Application.StartupPath + "\Plugins\" + objFileInfo.Name, ""))
 
-                    If net2common.ReadINI("GENERAL", "FINISHED", "Plugins\" + objFileInfo.Name, "") = "YES" Then
+                    If net2common.ReadINI("GENERAL", "FINISHED", Application.StartupPath + "\Plugins\" + objFileInfo.Name, "") = "YES" Then
                         pluginListView.Items(pluginListView.Items.Count - 1).Group = pluginListView.Groups(1)
                     Else
                         pluginListView.Items(pluginListView.Items.Count - 1).Group = pluginListView.Groups(0)
@@ -300,10 +299,12 @@ Partial Public Class Plugin_Editor
 
         Catch ex As Exception
             MessageBox.Show(ex.Message, "Error occured", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            ' A failure partway still writes out the parts already added, but the archive is not
+            ' reported as created.
+            zipPack.Close()
+            Exit Sub
         End Try
 
-        ' Close runs after the Catch as well, so a failure partway still writes out the parts
-        ' already added.
         zipPack.Close()
         zipPack = Nothing
         MsgBox("ZIP file created!", MsgBoxStyle.Information)

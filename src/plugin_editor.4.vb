@@ -174,13 +174,12 @@ Partial Public Class Plugin_Editor
         WriteINI("ITEM" & itemID.Text, "ACTIONS-COUNT", rezult.ToString, Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini")
         WriteINI("ITEM" & itemID.Text, "ACTION-" & rezult.ToString & "-DO", "NOTHING", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini")
 
-        ' Reloads the list, which reopens action 1.
-        load_items2list()
-
-        ' Clearing the type makes refreshHelper hide the type box and every parameter until an
-        ' action is clicked.
+        ' The type is cleared before the list is reloaded, as a double click on an item does, so
+        ' the reload reopens action 1 whole and unchanged, and a save keeps its type.
         ComboBox1.Text = ""
         refreshHelper()
+
+        load_items2list()
     End Sub
 
     ''' <summary>

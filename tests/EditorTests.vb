@@ -77,6 +77,8 @@ Public Class EditorTests
                      e.TextBox2.Text = "New App"
                      e.TextBox3.Text = "3"
                      e.TextBox19.Text = "http://localhost/new"
+                     ' On Windows the file dialog leaves the current folder where the exe was picked.
+                     Environment.CurrentDirectory = Path.GetDirectoryName(exe)
                      e.Button2.PerformClick()
                      Assert.Equal("Ed.exe", ReadINI("DETECTION", "EXE-NAME", Plugin("T_New")))
                      Assert.Equal("New App|UninstallString", ReadINI("DETECTION", "INSTALL-KEY", Plugin("T_New")))
@@ -201,6 +203,11 @@ Public Class EditorTests
                      EditAction(e, "%T%\gone.txt")
                      Assert.Equal("DELETE FILE", ReadINI("ITEM1", "ACTION-1-DO", Plugin("T_Ed1")))
                      Assert.Equal("%T%\gone.txt", ReadINI("ITEM1", "ACTION-1-PARAM1", Plugin("T_Ed1")))
+                     ' A save right after adding a second action keeps the first one's type.
+                     e.Button14.PerformClick()
+                     e.Button10.PerformClick()
+                     Assert.Equal("DELETE FILE", ReadINI("ITEM1", "ACTION-1-DO", Plugin("T_Ed1")))
+                     Assert.Equal("NOTHING", ReadINI("ITEM1", "ACTION-2-DO", Plugin("T_Ed1")))
                      Using answers As New DialogAnswerer(DialogResult.OK)
                          e.Button16.PerformClick()
                          Assert.Contains("%T% - " & Path.GetTempPath().TrimEnd("/"c), answers.Texts(0))
