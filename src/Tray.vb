@@ -152,7 +152,7 @@ Public Class Tray
                     ' one is no longer running, it is removed and its traces are erased once, on
                     ' that running-to-gone change. An application this agent never saw running
                     ' triggers nothing.
-                    If InStr(runningApps, autoCloseExeTarget) > 0 Then
+                    If InStr(runningApps, "=" & autoCloseExeTarget & "=") > 0 Then
 
                         If isInRunningList(autoCloseExeTarget) = -1 Then
                             runningAppsList.Items.Add(autoCloseExeTarget)
@@ -298,8 +298,9 @@ Public Class Tray
 
         If CheckFile(appSettsFolder & "\installed.ini") = True Then
 
+            ' With no program recorded the loop adds no program entry, and the rest of the menu
+            ' follows as usual.
             Dim recCount As Integer = Int(ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini", "0"))
-            If recCount = 0 Then End
 
 
             Dim estimateTracks As Boolean = False
@@ -622,7 +623,7 @@ Public Class Tray
         updateGroupInformation(gid, "infostring", 0, ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & toCalcPluginFileName, ""))
 
         Dim itemsCount As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & toCalcPluginFileName, "0"))
-        If itemsCount = 0 Then Exit Sub
+        If itemsCount = 0 Then stopBlinking() : Exit Sub
 
         Dim calculatedBytes As Long
         Dim taskenv As wipe_cleaning.taskEnviroment
@@ -695,7 +696,7 @@ Public Class Tray
         Dim toCalcPluginFileNameAAA As String = tmp011(0) & ".ini"
 
         Dim itemsCount As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & toCalcPluginFileNameAAA, "0"))
-        If itemsCount = 0 Then Exit Sub
+        If itemsCount = 0 Then stopBlinking() : Exit Sub
 
         Dim gid As Long = createGroupID()
         updateGroupInformation(gid, "infostring", 0, ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & toCalcPluginFileNameAAA, ""))
@@ -760,7 +761,7 @@ Public Class Tray
 
 
         Dim recCount As Integer = Int(ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini", "0"))
-        If recCount = 0 Then End
+        If recCount = 0 Then stopBlinking() : Exit Sub
 
         Dim gid As Long = createGroupID()
 
@@ -831,7 +832,7 @@ Public Class Tray
         startBlinking()
 
         Dim recCount As Integer = Int(ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini", "0"))
-        If recCount = 0 Then End
+        If recCount = 0 Then stopBlinking() : Exit Sub
 
         Dim gid As Long = createGroupID()
 
@@ -1095,6 +1096,7 @@ Public Class Tray
                     ' "=NOTEPAD.EXE=".
                     runningApps = runningApps & "=" & tmp4 & "="
                 End If
+                p.Dispose()
             Next
 
             ' runningApps must be rebuilt before these two calls, because both of them read it.

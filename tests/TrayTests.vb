@@ -92,6 +92,28 @@ Public Class TrayTests
     End Sub
 
     <Fact>
+    Public Sub NothingToDoLeavesTheAgentRunningAndItsIconStill()
+        OnUi(Sub()
+                 Dim d As String = Nothing
+                 Using t As Tray = StartedTray(d)
+                     MakePlugin("T_Empty", "[GENERAL]", "TITLE=Empty")
+                     CallPrivate(t, "menuClick_calculateApplicationItems", "calculT_Empty.ini")
+                     CallPrivate(t, "menuClick_eraseApplicationAllItems", "eraseT_Empty.ini")
+                     Assert.Equal(0, GetPrivate(t, "trayIconBlinkingTasks"))
+
+                     WriteINI("INFO", "RECORDS", "0", appSettsFolder & "\installed.ini")
+                     saveSet("SETTINGS", "TRAY-AGENT-MENU-MUST-UPDATE", "YES")
+                     CallPrivate(t, "ReBuildPopupMenu")
+                     Assert.DoesNotContain("Tray", Texts(t.ContextMenuStrip1.Items))
+                     Assert.Contains(softwareTitle, Texts(t.ContextMenuStrip1.Items))
+                     CallPrivate(t, "cleanAll")
+                     CallPrivate(t, "recalcALL")
+                     Assert.Equal(0, GetPrivate(t, "trayIconBlinkingTasks"))
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub NewProgramsCheckAlertsAndRebuildsTheMenu()
         OnUi(Sub()
                  Dim d As String = Nothing
