@@ -13,7 +13,9 @@ Partial Public Class WIPE_PROGRAM
             Me.BackgroundImageLayout = ImageLayout.None
             Me.BackgroundImage = Nothing
             startupDefault.BackgroundImageLayout = ImageLayout.None
+            Dim previousImage As Image = startupDefault.BackgroundImage
             startupDefault.BackgroundImage = Image.FromFile(Application.StartupPath & "/background.jpg")
+            If previousImage IsNot Nothing Then previousImage.Dispose()
         Catch ex As Exception
             ehrrRecord("WP1")
         End Try

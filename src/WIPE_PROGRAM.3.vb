@@ -97,6 +97,8 @@ Partial Public Class WIPE_PROGRAM
             Dim grpGraphics As Graphics
             grpGraphics = Graphics.FromImage(bmpResized)
             grpGraphics.DrawImage(bmpProcessed, 0, 0, bmpResized.Width + 1, bmpResized.Height + 1)
+            grpGraphics.Dispose()
+            bmpProcessed.Dispose()
             Return bmpResized
         Catch ex As Exception
             Return picSource
@@ -313,7 +315,7 @@ Partial Public Class WIPE_PROGRAM
             ' only for item boxes whose state actually changes, and onCheckedChanged then runs
             ' once for each of them.
             For z = 1 To allCalcLabelsInMegaList.Length - 1
-                If InStr(allCalcLabelsInMegaList(z), detectedProgID) > 0 Then
+                If allCalcLabelsInMegaListHELPER(z) = detectedProgID Then
                     ' For example, "calcfoo.ini3" split on ".ini" gives ("calcfoo", "3"). Element
                     ' 1 is the item number.
                     Dim aaa() As String = Split(allCalcLabelsInMegaList(z), ".ini")

@@ -58,8 +58,8 @@ Partial Public Class WIPE_PROGRAM
         If MsgBox(getTranslation("134"), MsgBoxStyle.Information Or MsgBoxStyle.YesNo) = MsgBoxResult.No Then Exit Sub
         OpenFileDialog3.CheckFileExists = True
         OpenFileDialog3.CheckPathExists = True
-        ' With this off, a chosen shortcut is returned as the .lnk itself rather than its target.
-        OpenFileDialog3.DereferenceLinks = False
+        ' A chosen shortcut is returned as its target, the tool itself.
+        OpenFileDialog3.DereferenceLinks = True
         OpenFileDialog3.ShowDialog()
     End Sub
 
@@ -68,8 +68,8 @@ Partial Public Class WIPE_PROGRAM
         MsgBox(getTranslation("135"), MsgBoxStyle.Information, softwareTitle)
 
         Try
-            ' Runs the chosen file and blocks until it exits. A launch failure is only logged as
-            ' WP25.
+            ' Runs the chosen file and blocks until it exits. A launch failure is logged as WP25
+            ' and nothing is copied.
             Dim otpDetect As New Process
             otpDetect.StartInfo.FileName = OpenFileDialog3.FileName
             otpDetect.StartInfo.WindowStyle = ProcessWindowStyle.Normal
@@ -79,9 +79,9 @@ Partial Public Class WIPE_PROGRAM
             otpDetect.Close()
         Catch ex As Exception
             ehrrRecord("WP25")
+            Exit Sub
         End Try
 
-        ' The copy runs even when launching failed above.
         copyBinaryFileUsingMemory(OpenFileDialog3.FileName, appSettsFolder & "\sdelete.exe")
         MsgBox(getTranslation("132"), MsgBoxStyle.Information, softwareTitle)
 

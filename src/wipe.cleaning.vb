@@ -78,8 +78,8 @@ Partial Public Class WIPE_PROGRAM
     Private Sub totalBytesRefresher_Tick(sender As Object, e As System.EventArgs) Handles totalBytesRefresher.Tick
 
 
-' The Dim initializers below run again on every jump back to this label. A retry after an
-' exception therefore restarts both totals from zero instead of double counting.
+' An exception, such as a listed label or total that is missing, ends this tick; the timer's next
+' tick counts both totals again from zero.
 REPEATTHEREFRESHER:
         Dim todo As Label
         Dim currentGroupID As String = ""
@@ -126,7 +126,7 @@ REPEATTHEREFRESHER:
             Next
 
         Catch ex As Exception
-            GoTo REPEATTHEREFRESHER
+            Exit Sub
         End Try
 
         'apply the last group
@@ -144,7 +144,7 @@ REPEATTHEFINISH:
             totalBytes.Text = FormatNumber(runningbytes.ToString, 0)
 
         Catch ex As Exception
-            GoTo REPEATTHEFINISH
+            Exit Sub
         End Try
 
 

@@ -83,6 +83,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Public Sub EstimateTickEndsWhenALabelOfTheListIsMissing()
+        OnUi(Sub()
+                 OneProgram(True)
+                 Using w As WIPE_PROGRAM = Started()
+                     Assert.True(Pump(Function() w.totalBytes.Text = "5"))
+                     w.totalBytesRefresher.Enabled = False
+                     For Each name As String In {"totalT_Main.ini", "calcT_Main.ini1"}
+                         w.myBox.Controls.RemoveByKey(name)
+                         Dim tick As Task = Task.Run(Sub() CallPrivate(w, "totalBytesRefresher_Tick", w.totalBytesRefresher, EventArgs.Empty))
+                         Assert.True(tick.Wait(5000), name)
+                     Next
+                 End Using
+             End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RightClickOnAnItemShowsItsTracks()
         OnUi(Sub()
                  Dim d As String = OneProgram(True)
