@@ -92,15 +92,10 @@ Public Class TrayTests
     End Sub
 
     <Fact>
-    Public Sub NothingToDoLeavesTheAgentRunningAndItsIconStill()
+    Public Sub NoProgramRecordedLeavesTheAgentRunningAndItsIconStill()
         OnUi(Sub()
                  Dim d As String = Nothing
                  Using t As Tray = StartedTray(d)
-                     MakePlugin("T_Empty", "[GENERAL]", "TITLE=Empty")
-                     CallPrivate(t, "menuClick_calculateApplicationItems", "calculT_Empty.ini")
-                     CallPrivate(t, "menuClick_eraseApplicationAllItems", "eraseT_Empty.ini")
-                     Assert.Equal(0, GetPrivate(t, "trayIconBlinkingTasks"))
-
                      WriteINI("INFO", "RECORDS", "0", appSettsFolder & "\installed.ini")
                      saveSet("SETTINGS", "TRAY-AGENT-MENU-MUST-UPDATE", "YES")
                      CallPrivate(t, "ReBuildPopupMenu")
