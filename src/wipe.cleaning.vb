@@ -78,9 +78,8 @@ Partial Public Class WIPE_PROGRAM
     Private Sub totalBytesRefresher_Tick(sender As Object, e As System.EventArgs) Handles totalBytesRefresher.Tick
 
 
-' An exception, such as a listed label or total that is missing, ends this tick; the timer's next
-' tick counts both totals again from zero.
-REPEATTHEREFRESHER:
+        ' An exception, such as a listed label or total that is missing, ends this tick; the next
+        ' tick of the timer counts both totals again from zero.
         Dim todo As Label
         Dim currentGroupID As String = ""
         Dim groupbytes As Long = 0
@@ -130,7 +129,6 @@ REPEATTHEREFRESHER:
         End Try
 
         'apply the last group
-REPEATTHEFINISH:
 
         Try
             If groupbytes > 0 Then
