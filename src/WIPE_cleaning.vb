@@ -11,7 +11,7 @@ Imports Microsoft.Win32
 ''' </summary>
 Public Module WIPE_cleaning
 
-    Public Delegate Function MyFooCallBack(ByVal gid As Long) As Long
+    Public Delegate Function GroupCallBack(ByVal gid As Long) As Long
 
     Public Structure taskEnviroment
         Dim doDelete As Boolean
@@ -22,7 +22,7 @@ Public Module WIPE_cleaning
         Dim expressCalcLabelName As String
         Dim expressCalcLabelOnObject As Control
         Dim runInBackground As Boolean
-        Dim groupCallBackSub As MyFooCallBack
+        Dim groupCallBackSub As GroupCallBack
         Dim groupID As Long
         Dim howCloseRunningApps_0ask1close2skip As Integer
     End Structure
@@ -41,7 +41,7 @@ Public Module WIPE_cleaning
         Dim bytesDetectedCurrently As Long
         Dim helperStringInformation As String
         Dim allAdded As Boolean
-        Dim callBack As MyFooCallBack
+        Dim callBack As GroupCallBack
         Dim callBackDone As Boolean
     End Structure
 
@@ -184,7 +184,7 @@ Public Module WIPE_cleaning
 
     Private Sub taskTracker_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles taskTracker.Tick
         For i As Integer = 1 To wipeGroupsDB.Length - 1
-            Dim cb As MyFooCallBack = Nothing, gid As Long
+            Dim cb As GroupCallBack = Nothing, gid As Long
             SyncLock dbLock
                 If wipeGroupsDB(i).allAdded And Not wipeGroupsDB(i).callBackDone Then
                     gid = wipeGroupsDB(i).groupID

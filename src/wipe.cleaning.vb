@@ -288,7 +288,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
 
         Dim groupDoneProcesses As Integer = 0
 
-        Dim grandcalledGroup As New WIPE_cleaning.MyFooCallBack(AddressOf cleaningGlobalTracksCompleted)
+        Dim groupCompleted As New WIPE_cleaning.GroupCallBack(AddressOf cleaningGlobalTracksCompleted)
         ' A fresh group ID is made for each run. cleaningRefresher and
         ' cleaningGlobalTracksCompleted find the run's byte count by this ID.
         cleaningGroupId = WIPE_cleaning.createGroupID()
@@ -325,7 +325,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
                                 .expressCalcLabelName = "tempExpressCalc4cleaning",
                                 .expressCalcLabelOnObject = cleaningPorgress,
                                 .runInBackground = True,
-                                .groupCallBackSub = grandcalledGroup,
+                                .groupCallBackSub = groupCompleted,
                                 .groupID = cleaningGroupId,
                                 .howCloseRunningApps_0ask1close2skip = autoUnlockPrograms_0ask1close2skip
                             }
