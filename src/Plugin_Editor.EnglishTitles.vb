@@ -10,24 +10,24 @@ Partial Public Class Plugin_Editor
         Dim aryFi As IO.FileInfo() = di.GetFiles()
         Dim fi As IO.FileInfo
 
-        Dim kk4, at As Integer
-        Dim erwsv As String
+        Dim itemsCount, at As Integer
+        Dim engTitle As String
 
         For Each fi In aryFi
             ' Any name containing ".ini" anywhere qualifies, including names such as "x.ini.bak".
             If InStr(fi.Name, ".ini") > 0 Then
 
-                kk4 = CInt(net2common.ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath + "\Plugins\" + fi.Name, "0"))
+                itemsCount = CInt(net2common.ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath + "\Plugins\" + fi.Name, "0"))
 
-                If kk4 > 0 Then
-                    For at = 1 To kk4
+                If itemsCount > 0 Then
+                    For at = 1 To itemsCount
 
-                        erwsv = net2common.ReadINI("ITEM" + CStr(at), "ENG-TITLE", Application.StartupPath + "\Plugins\" + fi.Name, "")
+                        engTitle = net2common.ReadINI("ITEM" + CStr(at), "ENG-TITLE", Application.StartupPath + "\Plugins\" + fi.Name, "")
                         ' The key is the upper-cased title, so titles differing only in case share
                         ' one entry. Existing entries are never overwritten.
-                        If Len(net2common.ReadINI("ITEMS", UCase(erwsv), Application.StartupPath + "\Languages\en-items.ini", "")) = 0 Then
+                        If Len(net2common.ReadINI("ITEMS", UCase(engTitle), Application.StartupPath + "\Languages\en-items.ini", "")) = 0 Then
                             ' The "No name" check is case-sensitive.
-                            If InStr(erwsv, "No name") = 0 Then net2common.WriteINI("ITEMS", UCase(erwsv), erwsv, Application.StartupPath + "\Languages\en-items.ini")
+                            If InStr(engTitle, "No name") = 0 Then net2common.WriteINI("ITEMS", UCase(engTitle), engTitle, Application.StartupPath + "\Languages\en-items.ini")
                         End If
                     Next
                 End If
@@ -45,28 +45,28 @@ Partial Public Class Plugin_Editor
         If Len(engLine) = 0 Then Exit Sub
         ' An empty answer here, including Cancel, is accepted. If confirmed, it sets the title to
         ' empty.
-        Dim replseanTo As String = InputBox("How to replace it?")
+        Dim replaceWith As String = InputBox("How to replace it?")
 
         Dim di As New IO.DirectoryInfo(Application.StartupPath + "\Plugins")
         Dim aryFi As IO.FileInfo() = di.GetFiles()
         Dim fi As IO.FileInfo
 
-        Dim kk4, at As Integer
-        Dim erwsv As String
+        Dim itemsCount, at As Integer
+        Dim engTitle As String
 
         For Each fi In aryFi
             If InStr(fi.Name, ".ini") > 0 Then
 
-                kk4 = CInt(net2common.ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath + "\Plugins\" + fi.Name, "0"))
+                itemsCount = CInt(net2common.ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath + "\Plugins\" + fi.Name, "0"))
 
-                If kk4 > 0 Then
-                    For at = 1 To kk4
-                        erwsv = net2common.ReadINI("ITEM" + CStr(at), "ENG-TITLE", Application.StartupPath + "\Plugins\" + fi.Name, "")
+                If itemsCount > 0 Then
+                    For at = 1 To itemsCount
+                        engTitle = net2common.ReadINI("ITEM" + CStr(at), "ENG-TITLE", Application.StartupPath + "\Plugins\" + fi.Name, "")
                         ' Matching is case-insensitive and by substring, but a confirmed match
                         ' replaces the whole ENG-TITLE value, not just the matched part.
-                        If InStr(LCase(erwsv), LCase(engLine)) > 0 Then
-                            If MsgBox("Action " + CStr(at) + " of plugin " + fi.Name + vbCrLf + vbCrLf + erwsv + vbCrLf + vbCrLf + "--> replace to -->" + vbCrLf + vbCrLf + replseanTo, vbQuestion + vbCritical + vbYesNo) = vbYes Then
-                                net2common.WriteINI("ITEM" + CStr(at), "ENG-TITLE", replseanTo, Application.StartupPath + "\Plugins\" + fi.Name)
+                        If InStr(LCase(engTitle), LCase(engLine)) > 0 Then
+                            If MsgBox("Action " + CStr(at) + " of plugin " + fi.Name + vbCrLf + vbCrLf + engTitle + vbCrLf + vbCrLf + "--> replace to -->" + vbCrLf + vbCrLf + replaceWith, vbQuestion + vbCritical + vbYesNo) = vbYes Then
+                                net2common.WriteINI("ITEM" + CStr(at), "ENG-TITLE", replaceWith, Application.StartupPath + "\Plugins\" + fi.Name)
                             End If
                         End If
                     Next
@@ -87,20 +87,20 @@ Partial Public Class Plugin_Editor
         Dim aryFi As IO.FileInfo() = di.GetFiles()
         Dim fi As IO.FileInfo
 
-        Dim kk4, at As Integer
-        Dim erwsv As String
+        Dim itemsCount, at As Integer
+        Dim engTitle As String
 
         For Each fi In aryFi
             If InStr(fi.Name, ".ini") > 0 Then
 
-                kk4 = CInt(net2common.ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath + "\Plugins\" + fi.Name, "0"))
+                itemsCount = CInt(net2common.ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath + "\Plugins\" + fi.Name, "0"))
 
-                If kk4 > 0 Then
-                    For at = 1 To kk4
-                        erwsv = net2common.ReadINI("ITEM" + CStr(at), "ENG-TITLE", Application.StartupPath + "\Plugins\" + fi.Name, "")
-                        If InStr(erwsv, TextBox9.Text) > 0 Then
-                            If isItIsListBox1(erwsv) = False Then
-                                ListBox1.Items.Add(erwsv)
+                If itemsCount > 0 Then
+                    For at = 1 To itemsCount
+                        engTitle = net2common.ReadINI("ITEM" + CStr(at), "ENG-TITLE", Application.StartupPath + "\Plugins\" + fi.Name, "")
+                        If InStr(engTitle, TextBox9.Text) > 0 Then
+                            If isInListBox1(engTitle) = False Then
+                                ListBox1.Items.Add(engTitle)
                             End If
                         End If
                     Next
@@ -111,12 +111,12 @@ Partial Public Class Plugin_Editor
     ''' <summary>
     ''' Exact, case-sensitive comparison, so titles differing only in case are listed separately.
     ''' </summary>
-    Private Function isItIsListBox1(ByVal what2 As String) As Boolean
-        isItIsListBox1 = False
+    Private Function isInListBox1(ByVal title As String) As Boolean
+        isInListBox1 = False
         Dim v As Integer
         For v = 0 To ListBox1.Items.Count - 1
-            If what2 = ListBox1.Items(v) Then
-                isItIsListBox1 = True
+            If title = ListBox1.Items(v) Then
+                isInListBox1 = True
                 Exit For
             End If
         Next

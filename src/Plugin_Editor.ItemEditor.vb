@@ -130,20 +130,18 @@ Partial Public Class Plugin_Editor
             CheckBox3.Checked = False
         End If
 
-        Dim tmp1 As String
-        Dim tmp2 As Integer
+        Dim actionsCount As Integer
         Dim i As Integer
-        tmp1 = ReadINI("ITEM" & itemID.Text, "ACTIONS-COUNT", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "0")
         ' ACTIONS-COUNT must be numeric. A missing key falls back to 0 and gives an empty list.
-        tmp2 = Int(tmp1)
+        actionsCount = Int(ReadINI("ITEM" & itemID.Text, "ACTIONS-COUNT", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "0"))
         itemList.Items.Clear()
-        If tmp2 > 0 Then
-            For i = 1 To tmp2
+        If actionsCount > 0 Then
+            For i = 1 To actionsCount
                 ' Entry text is for display only. Action k sits at list index k - 1.
                 itemList.Items.Add("# " & i)
             Next
         End If
-        If tmp2 > 0 Then
+        If actionsCount > 0 Then
             ' Setting SelectedIndex in code raises no MouseClick, so the first action is loaded
             ' explicitly. Loading it also clears parametersChanged, which the checkbox updates
             ' above have just set.
@@ -164,15 +162,10 @@ Partial Public Class Plugin_Editor
     ''' becomes 4 and ACTION-4-DO is written.
     ''' </summary>
     Private Sub Button14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button14.Click
-        Dim rezult As Integer
-        Dim tmp1 As String
-        Dim tmp2 As Integer
-        tmp1 = ReadINI("ITEM" & itemID.Text, "ACTIONS-COUNT", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "0")
-        tmp2 = Int(tmp1)
-        tmp2 = tmp2 + 1
-        rezult = tmp2
-        WriteINI("ITEM" & itemID.Text, "ACTIONS-COUNT", rezult.ToString, Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini")
-        WriteINI("ITEM" & itemID.Text, "ACTION-" & rezult.ToString & "-DO", "NOTHING", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini")
+        Dim newActionID As Integer
+        newActionID = Int(ReadINI("ITEM" & itemID.Text, "ACTIONS-COUNT", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "0")) + 1
+        WriteINI("ITEM" & itemID.Text, "ACTIONS-COUNT", newActionID.ToString, Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini")
+        WriteINI("ITEM" & itemID.Text, "ACTION-" & newActionID.ToString & "-DO", "NOTHING", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini")
 
         ' The type is cleared before the list is reloaded, as a double click on an item does, so
         ' the reload reopens action 1 whole and unchanged, and a save keeps its type.
@@ -187,9 +180,7 @@ Partial Public Class Plugin_Editor
     ''' </summary>
     Private Sub moseClickOnItemList(ByVal selectedActionID As Integer)
         actionID.Text = selectedActionID
-        Dim do1 As String
-        do1 = ReadINI("ITEM" & itemID.Text, "ACTION-" & actionID.Text & "-DO", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "")
-        ComboBox1.Text = do1
+        ComboBox1.Text = ReadINI("ITEM" & itemID.Text, "ACTION-" & actionID.Text & "-DO", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "")
         param1.Text = ReadINI("ITEM" & itemID.Text, "ACTION-" & actionID.Text & "-PARAM1", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "")
         param2.Text = ReadINI("ITEM" & itemID.Text, "ACTION-" & actionID.Text & "-PARAM2", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "")
         param3.Text = ReadINI("ITEM" & itemID.Text, "ACTION-" & actionID.Text & "-PARAM3", Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini", "")
@@ -266,7 +257,7 @@ Partial Public Class Plugin_Editor
         task.groupID = 0
         task.groupCallBackSub = Nothing
         task.howCloseRunningApps_0ask1close2skip = 0
-        Dim ProcessOpID As Long = processPlugin(task)
+        processPlugin(task)
         Beep()
     End Sub
 
@@ -292,7 +283,7 @@ Partial Public Class Plugin_Editor
         task.groupID = 0
         task.groupCallBackSub = Nothing
         task.howCloseRunningApps_0ask1close2skip = 0
-        Dim ProcessOpID As Long = processPlugin(task)
+        processPlugin(task)
         Beep()
     End Sub
 
@@ -303,7 +294,7 @@ Partial Public Class Plugin_Editor
     Private Sub Button16_Click(sender As Object, e As EventArgs) Handles Button16.Click
         ' LocalLow is reached as LocalApplicationData\..\LocalLow, and the ".." is shown as is,
         ' not normalised.
-        Dim tmp1 As String = "%LOCLOW% (Win6+ only) - " & Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\..\LocalLow" & Chr(13) & Chr(10)
+        Dim localLowLine As String = "%LOCLOW% (Win6+ only) - " & Environment.GetFolderPath(System.Environment.SpecialFolder.LocalApplicationData) & "\..\LocalLow" & Chr(13) & Chr(10)
         ' %T% drops the last character of GetTempPath, which ends in a directory separator; for
         ' example, C:\Temp\ becomes C:\Temp. %WD% is the first character of windir, e.g. C from
         ' C:\Windows.
@@ -323,7 +314,7 @@ Partial Public Class Plugin_Editor
         & getEDGEprofile() & Chr(13) & Chr(10) & "%IN% - Installation folder" & Chr(13) & Chr(10) & "%U% - " & Environment.GetEnvironmentVariable("UserProfile") & Chr(13) & Chr(10) & "%W% - " & Environment.GetEnvironmentVariable("windir") _
         & Chr(13) & Chr(10) & "%WD% - " & Mid(Environment.GetEnvironmentVariable("windir"), 1, 1) & Chr(13) & Chr(10) & "%AL% - " & Environment.GetFolderPath(System.Environment.SpecialFolder.CommonApplicationData) &
         Chr(13) & Chr(10) & "%DOCS% - " & Environment.GetFolderPath(System.Environment.SpecialFolder.MyDocuments) &
-        Chr(13) & Chr(10) & tmp1, MsgBoxStyle.OkOnly)
+        Chr(13) & Chr(10) & localLowLine, MsgBoxStyle.OkOnly)
     End Sub
 
     Private Sub Button19_Click(sender As Object, e As EventArgs) Handles Button19.Click

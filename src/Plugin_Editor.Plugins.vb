@@ -9,11 +9,11 @@ Partial Public Class Plugin_Editor
 
         Dim objDirInfo As New IO.DirectoryInfo(Application.StartupPath + "\Plugins")
 
-        Dim o2Info() As IO.FileInfo = objDirInfo.GetFiles("*.ini", IO.SearchOption.TopDirectoryOnly)
+        Dim objFilesInfo() As IO.FileInfo = objDirInfo.GetFiles("*.ini", IO.SearchOption.TopDirectoryOnly)
 
         Dim objFileInfo As IO.FileInfo
 
-        For Each objFileInfo In o2Info
+        For Each objFileInfo In objFilesInfo
             If Len(TextBox10.Text) = 0 Then
                 If InStr(objFileInfo.Name, ".ini") > 0 Then
                     ' Replace drops every ".ini" in the name, e.g. "Foo 2.ini" becomes "Foo
