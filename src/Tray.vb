@@ -84,14 +84,14 @@ Public Class Tray
 
             If Len(getSet("CLOSE-LIST-ITEMS", i.ToString)) > 0 Then
 
-                Dim tmp6 As String
-                tmp6 = UCase(getSet("CLOSE-LIST-ITEMS", i.ToString))
+                Dim closeListApp As String
+                closeListApp = UCase(getSet("CLOSE-LIST-ITEMS", i.ToString))
 
-                If InStr(runningApps, "=" & tmp6 & "=") > 0 Then
+                If InStr(runningApps, "=" & closeListApp & "=") > 0 Then
 
                     ' GetProcessesByName takes the name without extension, so "NOTEPAD.EXE" is
                     ' searched as "NOTEPAD".
-                    Dim p As Process() = Process.GetProcessesByName(Replace(tmp6, ".EXE", ""))
+                    Dim p As Process() = Process.GetProcessesByName(Replace(closeListApp, ".EXE", ""))
                     For Each p2close As Process In p
                         ' Errors are caught per process, so a process that cannot be closed does
                         ' not stop the others.
@@ -111,7 +111,7 @@ Public Class Tray
                             If Int(lastAlert) < (getUnixTime(Date.UtcNow) - 10) Then
                                 ' The balloon is shown only while this setting is empty.
                                 If getSet("SETTINGS", "CLOSE-THESE-APPS-POPUP-ON-CLOSE") = "" Then
-                                    createAlert(tmp6, GetTranslation("44"), ToolTipIcon.Info)
+                                    createAlert(closeListApp, GetTranslation("44"), ToolTipIcon.Info)
                                     saveSet("CLOSE-LIST-ITEMS", i.ToString & "-LAST-ALERT", getUnixTime(Date.UtcNow))
                                 End If
                             End If
@@ -573,19 +573,19 @@ Public Class Tray
         End If
 
 
-        Dim tmp009 As String = Mid(tag, 7, Len(tag))
+        Dim tagTarget As String = Mid(tag, 7, Len(tag))
         ' "delete" is 6 characters, so for the tag "deletefoo.ini3" the Mid gives "foo.ini3" and
         ' the Split gives {"foo", "3"}. The plugin file is rebuilt as "foo.ini" and the item
         ' number is 3.
-        Dim tmp011() As String = Split(tmp009, ".ini")
+        Dim tagParts() As String = Split(tagTarget, ".ini")
 
-        Dim itemTitle As String = getItemTranslation(tmp011(0) & ".ini", CInt(tmp011(1)), getLanguage)
+        Dim itemTitle As String = getItemTranslation(tagParts(0) & ".ini", CInt(tagParts(1)), getLanguage)
 
         taskenv.doDelete = True
         taskenv.ListBox_OK = Nothing
         taskenv.ListBox_ERR = Nothing
-        taskenv.pluginFileName = tmp011(0) & ".ini"
-        taskenv.pluginItemID = CInt(tmp011(1))
+        taskenv.pluginFileName = tagParts(0) & ".ini"
+        taskenv.pluginItemID = CInt(tagParts(1))
         taskenv.expressCalcLabelName = "tempLabel"
         taskenv.expressCalcLabelOnObject = Me
         ' This single-item erase runs in the foreground, so the byte count in wipeTasksDB is read
@@ -601,7 +601,7 @@ Public Class Tray
 
         Dim taskid As Integer = processPlugin(taskenv)
         Dim estimateString As String = GetTranslation("38")
-        estimateString = Replace(estimateString, "1%", ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & tmp011(0) & ".ini", ""))
+        estimateString = Replace(estimateString, "1%", ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & tagParts(0) & ".ini", ""))
         estimateString = Replace(estimateString, "2%", LCase(itemTitle))
 
         createAlert(Replace(GetTranslation("39"), "1%", FormatNumber(wipeTasksDB(taskid).currentBytes, 0, , , )), estimateString, ToolTipIcon.Warning)
@@ -612,10 +612,10 @@ Public Class Tray
 
         startBlinking()
 
-        Dim tmp009 As String = Mid(tag, 7, Len(tag))
-        Dim tmp011() As String = Split(tmp009, ".ini")
+        Dim tagTarget As String = Mid(tag, 7, Len(tag))
+        Dim tagParts() As String = Split(tagTarget, ".ini")
 
-        Dim toCalcPluginFileName As String = tmp011(0) & ".ini"
+        Dim toCalcPluginFileName As String = tagParts(0) & ".ini"
 
         ' The group carries the plugin title as its info string. The completion alert puts it into
         ' text 40 in place of "1%".
@@ -625,12 +625,11 @@ Public Class Tray
         Dim itemsCount As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & toCalcPluginFileName, "0"))
         If itemsCount = 0 Then stopBlinking() : Exit Sub
 
-        Dim calculatedBytes As Long
         Dim taskenv As wipe_cleaning.taskEnviroment
 
         For zz As Integer = 1 To itemsCount
 
-            If ReadINI("CHECKBOXES", UCase(tmp011(0) & ".ini" & zz), appSettsFolder & "\checkboxes.ini", "") = "Y" Then
+            If ReadINI("CHECKBOXES", UCase(tagParts(0) & ".ini" & zz), appSettsFolder & "\checkboxes.ini", "") = "Y" Then
 
                 taskenv.doDelete = False
                 taskenv.ListBox_OK = Nothing
@@ -647,8 +646,7 @@ Public Class Tray
                 ' Calculations always pass 0 here, whatever the auto-close setting is.
                 taskenv.howCloseRunningApps_0ask1close2skip = 0
 
-                Dim taskid As Integer = processPlugin(taskenv)
-                calculatedBytes = calculatedBytes + wipeTasksDB(taskid).currentBytes
+                processPlugin(taskenv)
 
             End If
 
@@ -690,28 +688,27 @@ Public Class Tray
 
         ' "erase" is 5 characters, so the tag "erasefoo.ini" becomes "foo.ini", and Split gives
         ' {"foo", ""}. Only element 0 is used here.
-        Dim tmp009 As String = Mid(tag, 6, Len(tag))
-        Dim tmp011() As String = Split(tmp009, ".ini")
+        Dim tagTarget As String = Mid(tag, 6, Len(tag))
+        Dim tagParts() As String = Split(tagTarget, ".ini")
 
-        Dim toCalcPluginFileNameAAA As String = tmp011(0) & ".ini"
+        Dim toErasePluginFileName As String = tagParts(0) & ".ini"
 
-        Dim itemsCount As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & toCalcPluginFileNameAAA, "0"))
+        Dim itemsCount As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & toErasePluginFileName, "0"))
         If itemsCount = 0 Then stopBlinking() : Exit Sub
 
         Dim gid As Long = createGroupID()
-        updateGroupInformation(gid, "infostring", 0, ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & toCalcPluginFileNameAAA, ""))
+        updateGroupInformation(gid, "infostring", 0, ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & toErasePluginFileName, ""))
 
-        Dim deletedBytes As Long
         Dim taskenv As wipe_cleaning.taskEnviroment
 
         For zz As Integer = 1 To itemsCount
 
-            If ReadINI("CHECKBOXES", UCase(tmp011(0) & ".ini" & zz), appSettsFolder & "\checkboxes.ini", "") = "Y" Then
+            If ReadINI("CHECKBOXES", UCase(tagParts(0) & ".ini" & zz), appSettsFolder & "\checkboxes.ini", "") = "Y" Then
 
                 taskenv.doDelete = True
                 taskenv.ListBox_OK = Nothing
                 taskenv.ListBox_ERR = Nothing
-                taskenv.pluginFileName = toCalcPluginFileNameAAA
+                taskenv.pluginFileName = toErasePluginFileName
                 taskenv.pluginItemID = zz
                 taskenv.expressCalcLabelName = "tempLabel"
                 taskenv.expressCalcLabelOnObject = Me
@@ -720,8 +717,7 @@ Public Class Tray
                 taskenv.groupID = gid
                 taskenv.howCloseRunningApps_0ask1close2skip = shouldCloseApps
 
-                Dim taskid As Integer = processPlugin(taskenv)
-                deletedBytes = deletedBytes + wipeTasksDB(taskid).currentBytes
+                processPlugin(taskenv)
 
             End If
 
@@ -765,14 +761,11 @@ Public Class Tray
 
         Dim gid As Long = createGroupID()
 
-        Dim deletedBytes As Long = 0
         Dim taskenv As wipe_cleaning.taskEnviroment
 
         For i As Integer = 1 To recCount
 
             Dim pluginFileName As String = ReadINI("INSTALLED", i & "-PLUGIN", appSettsFolder & "\installed.ini", "")
-            Dim progTitle As String = ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & pluginFileName, "")
-            Dim progVer As String = ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath & "\Plugins\" & pluginFileName, "")
 
 
             Dim totitems As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & pluginFileName, "0"))
@@ -795,8 +788,7 @@ Public Class Tray
                         taskenv.groupID = gid
                         taskenv.howCloseRunningApps_0ask1close2skip = shouldCloseApps
 
-                        Dim taskid As Integer = processPlugin(taskenv)
-                        deletedBytes = deletedBytes + wipeTasksDB(taskid).currentBytes
+                        processPlugin(taskenv)
 
                     End If
 
@@ -836,14 +828,11 @@ Public Class Tray
 
         Dim gid As Long = createGroupID()
 
-        Dim deletedBytes As Long = 0
         Dim taskenv As wipe_cleaning.taskEnviroment
 
         For i As Integer = 1 To recCount
 
             Dim pluginFileName As String = ReadINI("INSTALLED", i & "-PLUGIN", appSettsFolder & "\installed.ini", "")
-            Dim progTitle As String = ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & pluginFileName, "")
-            Dim progVer As String = ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath & "\Plugins\" & pluginFileName, "")
 
 
             Dim totitems As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & pluginFileName, "0"))
@@ -866,8 +855,7 @@ Public Class Tray
                         taskenv.groupID = gid
                         taskenv.howCloseRunningApps_0ask1close2skip = 0
 
-                        Dim taskid As Integer = processPlugin(taskenv)
-                        deletedBytes = deletedBytes + wipeTasksDB(taskid).currentBytes
+                        processPlugin(taskenv)
 
                     End If
 
@@ -1023,12 +1011,12 @@ Public Class Tray
 
             ' CLOSE-TA-NOW holds a Unix time. It is cleared before checking, so a request is used
             ' once, and a request older than 30 seconds is ignored instead of closing the agent.
-            Dim auc As String = getSet("SETTINGS", "CLOSE-TA-NOW")
+            Dim closeRequestTime As String = getSet("SETTINGS", "CLOSE-TA-NOW")
 
-            If Len(auc) > 0 Then
+            If Len(closeRequestTime) > 0 Then
                 saveSet("SETTINGS", "CLOSE-TA-NOW", "")
 
-                If getUnixTime(Date.UtcNow) < Int(auc) + 30 Then
+                If getUnixTime(Date.UtcNow) < Int(closeRequestTime) + 30 Then
                     'ok, highly close this fucking windows before its been assimilated ok?
                     Me.NotifyIcon1.Visible = False
                     Me.Dispose()
@@ -1043,7 +1031,7 @@ Public Class Tray
             End If
 
             Dim closeListItemsCount As Integer = Int(getSet("CLOSE-LIST-ITEMS", "COUNT"))
-            Dim reallyCloseListItemsCount As Integer = 0
+            Dim autoCleanOnCloseCount As Integer = 0
 
             'START OF
 
@@ -1060,7 +1048,7 @@ Public Class Tray
                         Dim progTitleUpper As String = UCase(ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & pluginFileName, ""))
 
                         If getSet("AUTO-CLEAN-ON-CLOSE", progTitleUpper) = "Y" Then
-                            reallyCloseListItemsCount = reallyCloseListItemsCount + 1
+                            autoCleanOnCloseCount = autoCleanOnCloseCount + 1
                         End If
                     End If
 
@@ -1074,27 +1062,27 @@ Public Class Tray
 
             ' Processes are enumerated only when there is something to watch: a close list or at
             ' least one auto-clean-on-close program.
-            If closeListItemsCount = 0 And reallyCloseListItemsCount = 0 Then
+            If closeListItemsCount = 0 And autoCleanOnCloseCount = 0 Then
                 Exit Sub
             End If
 
             runningApps = ""
 
-            Dim tmp4 As String = ""
+            Dim moduleName As String = ""
 
             ' Reading MainModule can throw for processes this agent may not inspect. Those
             ' processes are left out of runningApps rather than stopping the scan.
             For Each p As Process In Process.GetProcesses()
                 Try
-                    tmp4 = p.MainModule.ModuleName.ToUpper
+                    moduleName = p.MainModule.ModuleName.ToUpper
                 Catch ex As Exception
-                    tmp4 = ""
+                    moduleName = ""
                 End Try
-                If Len(tmp4) > 0 Then
+                If Len(moduleName) > 0 Then
                     ' Each name is wrapped in "=", giving "=A.EXE==B.EXE=". Searching for "=" &
                     ' name & "=" matches whole names only, so "NOTE.EXE" does not match
                     ' "=NOTEPAD.EXE=".
-                    runningApps = runningApps & "=" & tmp4 & "="
+                    runningApps = runningApps & "=" & moduleName & "="
                 End If
                 p.Dispose()
             Next
