@@ -65,7 +65,6 @@ Partial Public Class WIPE_Clean_And_TurnOFF
         Dim pluginFile As String
         Dim itemIndex As Integer
         Dim task As WIPE_cleaning.taskEnviroment
-        Dim result As Integer
 
         For i = 1 To records
             pluginFile = net2common.ReadINI("INSTALLED", CStr(i) + "-PLUGIN", net2common.appSettsFolder + "\installed.ini", "")
@@ -84,10 +83,10 @@ Partial Public Class WIPE_Clean_And_TurnOFF
                         task.expressCalcLabelOnObject = Me
                         task.runInBackground = True
                         ' The argument is ignored; completion always reports this form's group.
-                        task.groupCallBackSub = Function(something As Long) cleaningGlobalTracksCompleted(generalTracksPreviewGroupIDx)
+                        task.groupCallBackSub = Function(gid As Long) cleaningGlobalTracksCompleted(generalTracksPreviewGroupIDx)
                         task.groupID = generalTracksPreviewGroupIDx
                         task.howCloseRunningApps_0ask1close2skip = 1
-                        result = WIPE_cleaning.processPlugin(task)
+                        WIPE_cleaning.processPlugin(task)
                     End If
                 Next
             End If

@@ -9,20 +9,20 @@ Partial Public Class WIPE_Run_Once
     ''' Every path ends the whole process with End, whether or not the cleaner is relaunched.
     ''' </summary>
     Private Function cleaningGlobalTracksCompleted(ByVal gid As Long) As Long
-        Dim temp As Long = 0, len2 As Integer = WIPE_cleaning.wipeGroupsDB.Length - 1
-        For x As Integer = 0 To len2
-            ' When no group matches, temp stays 0 and no prompt is shown.
+        Dim detectedBytes As Long = 0
+        For x As Integer = 0 To WIPE_cleaning.wipeGroupsDB.Length - 1
+            ' When no group matches, detectedBytes stays 0 and no prompt is shown.
             If WIPE_cleaning.wipeGroupsDB(x).groupID = generalTracksPreviewGroupIDx Then
-                temp = WIPE_cleaning.wipeGroupsDB(x).bytesDetectedCurrently
+                detectedBytes = WIPE_cleaning.wipeGroupsDB(x).bytesDetectedCurrently
                 Exit For
             End If
         Next
 
-        If temp > runOnceAmount Then
+        If detectedBytes > runOnceAmount Then
             Dim s As String = getTranslation("1")
             ' The "1%" placeholder gets the byte count without decimals, for example 1234567
             ' becomes "1,234,567" under a culture that uses comma separators.
-            s = Replace(s, "1%", FormatNumber(temp.ToString, 0))
+            s = Replace(s, "1%", FormatNumber(detectedBytes.ToString, 0))
             If MsgBox(s & vbCrLf & vbCrLf & getTranslation("2"), MsgBoxStyle.Information Or MsgBoxStyle.YesNo, softwareTitle & " " & ReadGeneralINI(SCN, "VERSION")) = MsgBoxResult.Yes Then
                 Process.Start(Application.ExecutablePath, "")
             End If
@@ -35,32 +35,32 @@ Partial Public Class WIPE_Run_Once
         ' Disabled first so the scan is queued only once.
         starter.Enabled = False
 
-        Dim maxP As Integer = Int(ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini", "0"))
-        For x As Integer = 1 To maxP
+        Dim recCount As Integer = Int(ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini", "0"))
+        For x As Integer = 1 To recCount
             Dim plugFileName As String = ReadINI("INSTALLED", x & "-PLUGIN", appSettsFolder & "\installed.ini", "")
 
-            Dim maxP2 As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & plugFileName, "0"))
-            If maxP2 > 0 Then
-                For y As Integer = 1 To maxP2
+            Dim itemsCount As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & plugFileName, "0"))
+            If itemsCount > 0 Then
+                For y As Integer = 1 To itemsCount
                     ' The key is the uppercased plugin file name followed by the item number. "Y"
                     ' marks an enabled item.
                     If ReadINI("CHECKBOXES", UCase(plugFileName & y), appSettsFolder & "\checkboxes.ini", "") = "Y" Then
-                        Dim st As WIPE_cleaning.taskEnviroment
+                        Dim task As WIPE_cleaning.taskEnviroment
                         ' Scan only. Sizes are measured and nothing is deleted.
-                        st.doDelete = False
-                        st.ListBox_OK = Nothing
-                        st.ListBox_ERR = Nothing
+                        task.doDelete = False
+                        task.ListBox_OK = Nothing
+                        task.ListBox_ERR = Nothing
 
-                        st.pluginFileName = plugFileName
-                        st.pluginItemID = y
+                        task.pluginFileName = plugFileName
+                        task.pluginItemID = y
 
-                        st.expressCalcLabelName = "tempLabel"
-                        st.expressCalcLabelOnObject = Me
-                        st.runInBackground = True
-                        st.groupCallBackSub = Function(something As Long) cleaningGlobalTracksCompleted(generalTracksPreviewGroupIDx)
-                        st.groupID = generalTracksPreviewGroupIDx
-                        st.howCloseRunningApps_0ask1close2skip = 0
-                        Dim da As Integer = WIPE_cleaning.processPlugin(st)
+                        task.expressCalcLabelName = "tempLabel"
+                        task.expressCalcLabelOnObject = Me
+                        task.runInBackground = True
+                        task.groupCallBackSub = Function(gid As Long) cleaningGlobalTracksCompleted(generalTracksPreviewGroupIDx)
+                        task.groupID = generalTracksPreviewGroupIDx
+                        task.howCloseRunningApps_0ask1close2skip = 0
+                        WIPE_cleaning.processPlugin(task)
                     End If
                 Next
             End If
@@ -77,11 +77,11 @@ Partial Public Class WIPE_Run_Once
         ' A window manager keeps a shown window on the screen, so the form is hidden once shown.
         Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
 
-        Dim app As String = ""
+        Dim proSuffix As String = ""
         If PRO_isItPro() Then
-            app = " PRO"
+            proSuffix = " PRO"
         End If
-        Me.Text = softwareTitle & " " & ReadGeneralINI(SCN, "VERSION") & app
+        Me.Text = softwareTitle & " " & ReadGeneralINI(SCN, "VERSION") & proSuffix
 
         Me.Icon = My.Resources.OLD_STYLE_ICON
 
