@@ -52,12 +52,12 @@ Partial Public Class WIPE_PROGRAM
         Next
     End Sub
 
-    Private Sub removedEffectedPluginOnlyIfExists(ByVal aaa As String)
-        If Len(aaa) = 0 Then Exit Sub
+    Private Sub removedEffectedPluginOnlyIfExists(ByVal pluginFile As String)
+        If Len(pluginFile) = 0 Then Exit Sub
         Dim remID As Integer = -1
         For itm As Integer = 0 To UBound(effectedPlugins)
             If Len(effectedPlugins(itm)) > 0 Then
-                If effectedPlugins(itm) = aaa Then
+                If effectedPlugins(itm) = pluginFile Then
                     remID = itm
                 End If
             End If
@@ -74,14 +74,14 @@ Partial Public Class WIPE_PROGRAM
         redrawEffectedPlugins()
     End Sub
 
-    Private Sub addEffectedPluginIfNotAlreadyAdded(ByVal aaa As String)
-        If Len(aaa) = 0 Then Exit Sub
+    Private Sub addEffectedPluginIfNotAlreadyAdded(ByVal pluginFile As String)
+        If Len(pluginFile) = 0 Then Exit Sub
         For itm As Integer = 0 To UBound(effectedPlugins)
-            If effectedPlugins(itm) = aaa Then Exit Sub 'Already added!
+            If effectedPlugins(itm) = pluginFile Then Exit Sub 'Already added!
         Next
         ' Using Length as the new upper bound adds exactly one slot.
         ReDim Preserve effectedPlugins(effectedPlugins.Length)
-        effectedPlugins(UBound(effectedPlugins)) = aaa
+        effectedPlugins(UBound(effectedPlugins)) = pluginFile
         destroyEffectedPluginsImages()
         redrawEffectedPlugins()
     End Sub
@@ -318,8 +318,8 @@ Partial Public Class WIPE_PROGRAM
                 If allCalcLabelsInMegaListHELPER(z) = detectedProgID Then
                     ' For example, "calcfoo.ini3" split on ".ini" gives ("calcfoo", "3"). Element
                     ' 1 is the item number.
-                    Dim aaa() As String = Split(allCalcLabelsInMegaList(z), ".ini")
-                    Dim theCheckbox As CheckBox = myBox.Controls.Item("chk" & detectedProgID & aaa(1))
+                    Dim nameParts() As String = Split(allCalcLabelsInMegaList(z), ".ini")
+                    Dim theCheckbox As CheckBox = myBox.Controls.Item("chk" & detectedProgID & nameParts(1))
                     If caller.Checked = True Then
                         theCheckbox.Checked = True
                     Else
@@ -334,18 +334,18 @@ Partial Public Class WIPE_PROGRAM
 
     Private Sub PluginOptionsClicked(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim senderList As LinkLabel = sender
+            Dim senderLink As LinkLabel = sender
             ' Position 9 skips the 8-character "progmenu" prefix, leaving the plugin file name.
-            Dim detectedProgramName As String = Mid(senderList.Name.ToString, 9, Len(senderList.Name.ToString))
+            Dim detectedProgramName As String = Mid(senderLink.Name.ToString, 9, Len(senderLink.Name.ToString))
             menuBTNclicked.Text = detectedProgramName
-            myBoxContextMenuStrip.Name = senderList.Name.ToString
+            myBoxContextMenuStrip.Name = senderLink.Name.ToString
             myBoxContextMenuStrip.Items.Clear()
             myBoxContextMenuStrip.Items.Add(net2common.getTranslation("153").Replace("1%", net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & detectedProgramName, "")))
             ' The tag, not the translated caption, identifies the action.
             myBoxContextMenuStrip.Items(myBoxContextMenuStrip.Items.Count - 1).Tag = "NeverDetectThisProg"
-            myBox.Controls.Item(senderList.Name.ToString).ContextMenuStrip = myBoxContextMenuStrip
-            myBox.Controls.Item(senderList.Name.ToString).ContextMenuStrip.Show(myBox.Controls.Item(senderList.Name.ToString), 0, 0)
-            AddHandler myBox.Controls.Item(senderList.Name.ToString).ContextMenuStrip.Closing, AddressOf PluginOptionsClicked
+            myBox.Controls.Item(senderLink.Name.ToString).ContextMenuStrip = myBoxContextMenuStrip
+            myBox.Controls.Item(senderLink.Name.ToString).ContextMenuStrip.Show(myBox.Controls.Item(senderLink.Name.ToString), 0, 0)
+            AddHandler myBox.Controls.Item(senderLink.Name.ToString).ContextMenuStrip.Closing, AddressOf PluginOptionsClicked
         Catch ex As Exception
             ehrrRecord("WPPLOPCL")
         End Try
@@ -353,11 +353,11 @@ Partial Public Class WIPE_PROGRAM
 
     Private Sub mouseOverCheckbox(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim senderList As CheckBox = sender
-            senderList.BackColor = lineColorInMegaList
+            Dim senderCheckBox As CheckBox = sender
+            senderCheckBox.BackColor = lineColorInMegaList
             ' Position 4 skips "chk". The rest matches the suffix of the "calc" label, so the
             ' checkbox and its size label highlight as one row.
-            Dim calcName As String = Mid(senderList.Name.ToString, 4, Len(senderList.Name.ToString))
+            Dim calcName As String = Mid(senderCheckBox.Name.ToString, 4, Len(senderCheckBox.Name.ToString))
             Dim lblCalc As Label = myBox.Controls.Item("calc" & calcName)
             lblCalc.BackColor = lineColorInMegaList
         Catch ex As Exception
@@ -370,9 +370,9 @@ Partial Public Class WIPE_PROGRAM
             ' While ignoreMouseMove equals getUnixTime(Date.Now), the highlight is kept when the
             ' pointer leaves.
             If ignoreMouseMove = getUnixTime(Date.Now) Then Exit Sub
-            Dim senderList As CheckBox = sender
-            senderList.BackColor = Color.Transparent
-            Dim calcName As String = Mid(senderList.Name.ToString, 4, Len(senderList.Name.ToString))
+            Dim senderCheckBox As CheckBox = sender
+            senderCheckBox.BackColor = Color.Transparent
+            Dim calcName As String = Mid(senderCheckBox.Name.ToString, 4, Len(senderCheckBox.Name.ToString))
             Dim lblCalc As Label = myBox.Controls.Item("calc" & calcName)
             lblCalc.BackColor = Color.Transparent
         Catch ex As Exception
@@ -382,10 +382,10 @@ Partial Public Class WIPE_PROGRAM
 
     Private Sub mouseOverCalc(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim senderList As Label = sender
-            senderList.BackColor = lineColorInMegaList
+            Dim senderLabel As Label = sender
+            senderLabel.BackColor = lineColorInMegaList
             ' Position 5 skips "calc", leaving the suffix shared with the "chk" checkbox.
-            Dim calcName As String = Mid(senderList.Name.ToString, 5, Len(senderList.Name.ToString))
+            Dim calcName As String = Mid(senderLabel.Name.ToString, 5, Len(senderLabel.Name.ToString))
             Dim chkCalc As CheckBox = myBox.Controls.Item("chk" & calcName)
             chkCalc.BackColor = lineColorInMegaList
         Catch ex As Exception
@@ -395,9 +395,9 @@ Partial Public Class WIPE_PROGRAM
 
     Private Sub mouseLeftCalc(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim senderList As Label = sender
-            senderList.BackColor = Color.Transparent
-            Dim calcName As String = Mid(senderList.Name.ToString, 5, Len(senderList.Name.ToString))
+            Dim senderLabel As Label = sender
+            senderLabel.BackColor = Color.Transparent
+            Dim calcName As String = Mid(senderLabel.Name.ToString, 5, Len(senderLabel.Name.ToString))
             Dim chkCalc As CheckBox = myBox.Controls.Item("chk" & calcName)
             chkCalc.BackColor = Color.Transparent
         Catch ex As Exception
@@ -407,9 +407,9 @@ Partial Public Class WIPE_PROGRAM
 
     Private Sub onCheckedChanged(ByVal sender As Object, ByVal e As EventArgs)
         Try
-            Dim senderList As CheckBox = sender
-            senderList.Enabled = False
-            Dim restOfName As String = Mid(senderList.Name.ToString, 4, Len(senderList.Name.ToString))
+            Dim senderCheckBox As CheckBox = sender
+            senderCheckBox.Enabled = False
+            Dim restOfName As String = Mid(senderCheckBox.Name.ToString, 4, Len(senderCheckBox.Name.ToString))
             ' The plugin ID keeps its ".ini" inside control names, so splitting on ".ini"
             ' separates the file name from the item number. For example, "foo.ini3" gives ("foo",
             ' "3"). This holds only while ".ini" appears once in the file name.
@@ -421,9 +421,9 @@ Partial Public Class WIPE_PROGRAM
             ' Unless the basic tray menu is set, any checkbox change flags the tray agent menu for
             ' update.
             If net2common.getSet("SETTINGS", "TRAY-BASIC-MENU") <> "YES" Then net2common.saveSet("SETTINGS", "TRAY-AGENT-MENU-MUST-UPDATE", "YES")
-            richItemName = UCase(senderList.Text)
+            richItemName = UCase(senderCheckBox.Text)
             Dim richProgName As String = UCase(net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & detectedProgID(0) & ".ini", ""))
-            If senderList.Checked Then
+            If senderCheckBox.Checked Then
                 net2common.WriteINI("CHECKBOXES", richKeyName, "Y", appSettsFolder & "\checkboxes.ini")
                 ' This key is built from the uppercased program title and the checkbox text. The
                 ' text includes the admin warning when one was appended, so a REQUIRE-ADMIN item
@@ -445,7 +445,7 @@ Partial Public Class WIPE_PROGRAM
                 TaskPar.groupID = 0
                 TaskPar.groupCallBackSub = Nothing
                 TaskPar.howCloseRunningApps_0ask1close2skip = 0
-                Dim res As Integer = processPlugin(TaskPar)
+                processPlugin(TaskPar)
 
             Else
                 net2common.WriteINI("CHECKBOXES", richKeyName, "N", appSettsFolder & "\checkboxes.ini")
@@ -463,7 +463,7 @@ Partial Public Class WIPE_PROGRAM
                     End If
                 Next
             End If
-            senderList.Enabled = True
+            senderCheckBox.Enabled = True
         Catch ex As Exception
             ehrrRecord("WP21")
         End Try

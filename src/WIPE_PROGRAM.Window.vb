@@ -51,15 +51,15 @@ Partial Public Class WIPE_PROGRAM
         Me.Visible = False
         Me.Hide()
         Application.DoEvents()
-        Dim fl As Integer, st As Date
+        Dim elapsedSeconds As Integer, closingStart As Date
 
-        st = Now
+        closingStart = Now
 ' This polls with DoEvents until no task reports isRunning or more than 15 whole seconds have
 ' passed. Either way End terminates the process without waiting further.
 checklastone:
         Application.DoEvents()
-        fl = DateDiff(DateInterval.Second, st, Now)
-        If fl > 15 Then End
+        elapsedSeconds = DateDiff(DateInterval.Second, closingStart, Now)
+        If elapsedSeconds > 15 Then End
 
         For i As Integer = 0 To 501
             If wipeTasksDB(i).isRunning Then GoTo checklastone
@@ -70,8 +70,8 @@ checklastone:
 
     Private Sub WIPE_PROGRAM_Load(sender As Object, e As System.EventArgs) Handles MyBase.Load
         Dim remain As Integer
-        Dim rez As Rectangle
-        Dim txt As String: Dim verid As Integer
+        Dim workingArea As Rectangle
+        Dim txt As String: Dim reminderDraw As Integer
         'form size
         Dim free_space As Integer
         ' remain is the border width on each side. For example, a width gap of 16 gives 8.
@@ -86,9 +86,9 @@ checklastone:
 
         ' The working area excludes the taskbar. Adding its Top and Left keeps the window centred
         ' on a secondary monitor with an offset origin.
-        rez = Windows.Forms.Screen.FromControl(Me).WorkingArea
-        Me.Top = rez.Top + CInt((rez.Height / 2) - (Me.Height / 2))
-        Me.Left = rez.Left + CInt((rez.Width / 2) - (Me.Width / 2))
+        workingArea = Windows.Forms.Screen.FromControl(Me).WorkingArea
+        Me.Top = workingArea.Top + CInt((workingArea.Height / 2) - (Me.Height / 2))
+        Me.Left = workingArea.Left + CInt((workingArea.Width / 2) - (Me.Width / 2))
 
         Me.Icon = My.Resources.OLD_STYLE_ICON
 
@@ -198,8 +198,8 @@ checklastone:
         Randomize()
         ' This gives a whole number from 1 to 10. Values above 5 hide the reminder, so a non-PRO
         ' user sees it on about half of launches.
-        verid = Int((10 * Rnd()) + 1)
-        If PRO_isItPro() Or verid > 5 Then
+        reminderDraw = Int((10 * Rnd()) + 1)
+        If PRO_isItPro() Or reminderDraw > 5 Then
             LinkLabel6.Visible = False
         Else
             LinkLabel6.Text = getTranslation("117")
@@ -233,15 +233,15 @@ checklastone:
     End Sub
 
     Private Function is_there_new_or_removed_programs() As Boolean
-        Dim r As Boolean, tc As Integer, il As Integer, rl As Integer
-        r = analyze_installed_progs(True, Label1, ProgressBar1)
+        Dim listChanged As Boolean, newCount As Integer, il As Integer, removedCount As Integer
+        listChanged = analyze_installed_progs(True, Label1, ProgressBar1)
 
         'analyze if there are any changes
-        tc = Int(ReadINI("COUNT", "NEW-INSTALLED", appSettsFolder & "\installed-changes.ini", "0"))
-        rl = Int(ReadINI("COUNT", "REMOVED", appSettsFolder & "\installed-changes.ini", "0"))
+        newCount = Int(ReadINI("COUNT", "NEW-INSTALLED", appSettsFolder & "\installed-changes.ini", "0"))
+        removedCount = Int(ReadINI("COUNT", "REMOVED", appSettsFolder & "\installed-changes.ini", "0"))
 
-        If tc > 0 Then
-            For il = 1 To tc
+        If newCount > 0 Then
+            For il = 1 To newCount
                 ' newProgramsItemHelper is not reset here, so rows keep numbering on from earlier
                 ' calls.
                 newProgramsItemHelper = newProgramsItemHelper + 1
@@ -251,9 +251,9 @@ checklastone:
             newProgsScroll.Focus()
         End If
         ' When both lists have entries, one row number is skipped to separate them.
-        If tc > 0 And rl > 0 Then newProgramsItemHelper = newProgramsItemHelper + 1
-        If rl > 0 Then
-            For il = 1 To rl
+        If newCount > 0 And removedCount > 0 Then newProgramsItemHelper = newProgramsItemHelper + 1
+        If removedCount > 0 Then
+            For il = 1 To removedCount
                 newProgramsItemHelper = newProgramsItemHelper + 1
                 addIconLine(newProgramsItemHelper, ReadINI("REMOVED", il.ToString, appSettsFolder & "\installed-changes.ini", ""), 1)
             Next
@@ -263,7 +263,7 @@ checklastone:
         If newProgramsItemHelper > 7 Then newProgsScroll.BackColor = Color.White
 
         ' This returns the result of analyze_installed_progs, not whether any change was found.
-        is_there_new_or_removed_programs = r
+        is_there_new_or_removed_programs = listChanged
     End Function
 
 End Class

@@ -20,9 +20,7 @@ Partial Public Class WIPE_PROGRAM
                 Dim folderitems As Integer = Int(ReadINI("ITEMS", "TOTAL-COUNT", Application.StartupPath & "\Plugins\" & currplugin, "0"))
                 If folderitems > 0 Then
                     For pluginitemid As Integer = 1 To folderitems
-                        Dim todo As Label
-                        todo = myBox.Controls.Item("calc" & currplugin & pluginitemid)
-                        todo.Text = "..."
+                        myBox.Controls.Item("calc" & currplugin & pluginitemid).Text = "..."
                     Next
                 End If
             Next
@@ -55,7 +53,7 @@ Partial Public Class WIPE_PROGRAM
                                 .groupID = 0,
                                 .howCloseRunningApps_0ask1close2skip = 0
                             }
-                            Dim preview As Integer = processPlugin(myenv)
+                            processPlugin(myenv)
                         Else
                             ' Unchecked items are blanked so the totals refresher counts nothing
                             ' for them.
@@ -80,7 +78,6 @@ Partial Public Class WIPE_PROGRAM
 
         ' An exception, such as a listed label or total that is missing, ends this tick; the next
         ' tick of the timer counts both totals again from zero.
-        Dim todo As Label
         Dim currentGroupID As String = ""
         Dim groupbytes As Long = 0
         Dim runningbytes As Long = 0
@@ -110,16 +107,16 @@ Partial Public Class WIPE_PROGRAM
                     groupbytes = 0
                 End If
 
-                Dim xitems As String = myBox.Controls.Item(allCalcLabelsInMegaList(i)).Text
+                Dim labelText As String = myBox.Controls.Item(allCalcLabelsInMegaList(i)).Text
 
-                If Len(xitems) > 0 Then
+                If Len(labelText) > 0 Then
                     ' Dots are stripped so a label reading "1.234" adds 1234. A pending "..."
                     ' becomes an empty string, which fails IsNumeric, so items still being
                     ' estimated add nothing.
-                    xitems = xitems.Replace(".", "")
-                    If IsNumeric(xitems) Then
-                        groupbytes += xitems
-                        runningbytes += xitems
+                    labelText = labelText.Replace(".", "")
+                    If IsNumeric(labelText) Then
+                        groupbytes += labelText
+                        runningbytes += labelText
                     End If
                 End If
             Next
@@ -329,7 +326,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
                                 .groupID = cleaningGroupId,
                                 .howCloseRunningApps_0ask1close2skip = autoUnlockPrograms_0ask1close2skip
                             }
-                            Dim result As Integer = WIPE_cleaning.processPlugin(myenv)
+                            WIPE_cleaning.processPlugin(myenv)
                         End If
                         'end if prefskey = "Y"
                     End If
@@ -392,10 +389,9 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
             Button7.Visible = True
             Button8.Visible = False
 
-            Dim cleanRT As String = cleaningERRbox.Text
             ' The error link and its label are filled only when some task wrote errors into
             ' cleaningERRbox.
-            If Len(cleanRT) > 0 Then
+            If Len(cleaningERRbox.Text) > 0 Then
                 LinkLabel8.Text = (getTranslation("145"))
                 Label26x.Text = getTranslation("115")
             End If
@@ -454,21 +450,21 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
         Dim elevatedProcess As Process = Nothing
 
         Try
-            Dim mydeletionprocess As New ProcessStartInfo
-            mydeletionprocess.FileName = Application.ExecutablePath
+            Dim elevatedStartInfo As New ProcessStartInfo
+            elevatedStartInfo.FileName = Application.ExecutablePath
 
             'Check if the current OS is Vista or windows 7
             If Environment.OSVersion.Version.Major >= 6 Then
                 ' The "runas" verb asks Windows to start the copy elevated. It takes effect only
                 ' because UseShellExecute is True below.
-                mydeletionprocess.Verb = "runas"
+                elevatedStartInfo.Verb = "runas"
             End If
 
-            mydeletionprocess.Arguments = ""
-            mydeletionprocess.WindowStyle = ProcessWindowStyle.Normal
+            elevatedStartInfo.Arguments = ""
+            elevatedStartInfo.WindowStyle = ProcessWindowStyle.Normal
 
-            mydeletionprocess.UseShellExecute = True
-            elevatedProcess = Process.Start(mydeletionprocess)
+            elevatedStartInfo.UseShellExecute = True
+            elevatedProcess = Process.Start(elevatedStartInfo)
 
         Catch ex As Exception
             ehrrRecord("WP22")
@@ -507,13 +503,13 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
         End Try
 
 
-        Dim runninghPro As String = ""
+        Dim runningProcesses As String = ""
         Try
             For Each proc As Process In Process.GetProcesses()
-                runninghPro &= proc.ProcessName & vbCrLf
+                runningProcesses &= proc.ProcessName & vbCrLf
             Next
         Catch ex As Exception
-            runninghPro = "Error getting running windows"
+            runningProcesses = "Error getting running windows"
         End Try
 
 
@@ -531,7 +527,7 @@ REPEAT_TILL_RUNNING_PROCESSES_ARE_DONE:
             SW.WriteLine("Please send this file to our support department at " & getURL(net2appOnly.SCN, "www"))
             SW.WriteLine(" ")
 
-            SW.WriteLine("RUNNING PROCESSES: " & vbCrLf & runninghPro)
+            SW.WriteLine("RUNNING PROCESSES: " & vbCrLf & runningProcesses)
 
             SW.WriteLine(" ")
             SW.Write(cleaningERRbox.Text)

@@ -122,8 +122,8 @@ Partial Public Class WIPE_PROGRAM
         End If
 
         ' This setting is inverted: checked stores "" and unchecked stores "NO", so a missing
-        ' value loads as checked. EMPTY-FILES works the same way, and the load code at 318 and 361
-        ' tests for "".
+        ' value loads as checked. EMPTY-FILES works the same way, and loadPreferencesList tests both
+        ' for "".
         If CheckBox5.Checked = True Then
             saveSet("SETTINGS", "CLOSE-THESE-APPS-POPUP-ON-CLOSE", "")
         Else
