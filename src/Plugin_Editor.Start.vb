@@ -1,7 +1,5 @@
 #Region "Imports"
 
-Imports System.Data.SQLite
-Imports Wipe.Localization
 Imports System.Management
 
 #End Region

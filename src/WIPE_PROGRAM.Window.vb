@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.Runtime.InteropServices.Marshal
-Imports System.Data.SQLite
 Imports Microsoft.Win32
 
 
