@@ -51,7 +51,7 @@ Partial Public Class Plugin_Editor
         If MsgBox("Are you sure you wish to delete action #" & selectedID, vbCritical + vbYesNo, Nothing) = vbNo Then Exit Sub
         FileAlias = Application.StartupPath & "\Plugins\" & selectedItem.Text & ".ini"
         totalCount = ReadINI("ITEMS", "TOTAL-COUNT", FileAlias, "0")
-        WriteINI("ITEMS", "TOTAL-COUNT", CStr(Int(totalCount - 1)), FileAlias)
+        WriteINI("ITEMS", "TOTAL-COUNT", CStr(totalCount - 1), FileAlias)
 
         Dim i2 As Integer
         oldCount = ReadINI("ITEM" & selectedID, "ACTIONS-COUNT", FileAlias, "0")

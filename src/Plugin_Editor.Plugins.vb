@@ -24,7 +24,7 @@ Partial Public Class Plugin_Editor
                     ' Items.Add below.
                     ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile(Application.StartupPath + "/Plugins/" + pictureName))
 
-                    Dim lvi1 As New ListViewItem
+                    Dim lvi1 As ListViewItem
 
                     lvi1 = pluginListView.Items.Add(objFileInfo.Name, objFileInfo.Name)
                     lvi1.SubItems.Add(net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath + "\Plugins\" + objFileInfo.Name, "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath + "\Plugins\" + objFileInfo.Name, ""))
@@ -47,7 +47,7 @@ Partial Public Class Plugin_Editor
                     Dim pictureName As String = objFileInfo.Name.Replace(".ini", "") + ".png"
                     ImageList4plugins.Images.Add(objFileInfo.Name, Image.FromFile(Application.StartupPath + "/Plugins/" + pictureName))
 
-                    Dim lvi1 As New ListViewItem
+                    Dim lvi1 As ListViewItem
 
                     lvi1 = pluginListView.Items.Add(objFileInfo.Name, objFileInfo.Name)
                     lvi1.SubItems.Add(net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath + "\Plugins\" + objFileInfo.Name, "") + " " + net2common.ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath + "\Plugins\" + objFileInfo.Name, ""))

@@ -128,8 +128,6 @@ Partial Public Class WIPE_PROGRAM
         Dim j As Integer
         For installedID As Integer = 1 To installedProgramsMaxID
             Dim detectedProgID As String = net2common.ReadINI("INSTALLED", installedID & "-PLUGIN", appSettsFolder & "\installed.ini", "")
-            Dim Program_Name As String = net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & detectedProgID, "")
-            Dim Program_CheckedItems As String = net2common.ReadINI("GENERAL", "VERSION2SHOW", Application.StartupPath & "\Plugins\" & detectedProgID, "")
             Dim aMultiCheckSupercede As New CheckBox
             ' An icon that cannot be loaded throws here and skips the whole header row: the icon,
             ' the program checkbox, the options link and its 15 px. The item rows below are still
@@ -336,16 +334,16 @@ Partial Public Class WIPE_PROGRAM
         Try
             Dim senderLink As LinkLabel = sender
             ' Position 9 skips the 8-character "progmenu" prefix, leaving the plugin file name.
-            Dim detectedProgramName As String = Mid(senderLink.Name.ToString, 9, Len(senderLink.Name.ToString))
+            Dim detectedProgramName As String = Mid(senderLink.Name, 9, Len(senderLink.Name))
             menuBTNclicked.Text = detectedProgramName
-            myBoxContextMenuStrip.Name = senderLink.Name.ToString
+            myBoxContextMenuStrip.Name = senderLink.Name
             myBoxContextMenuStrip.Items.Clear()
             myBoxContextMenuStrip.Items.Add(net2common.getTranslation("153").Replace("1%", net2common.ReadINI("GENERAL", "TITLE", Application.StartupPath & "\Plugins\" & detectedProgramName, "")))
             ' The tag, not the translated caption, identifies the action.
             myBoxContextMenuStrip.Items(myBoxContextMenuStrip.Items.Count - 1).Tag = "NeverDetectThisProg"
-            myBox.Controls.Item(senderLink.Name.ToString).ContextMenuStrip = myBoxContextMenuStrip
-            myBox.Controls.Item(senderLink.Name.ToString).ContextMenuStrip.Show(myBox.Controls.Item(senderLink.Name.ToString), 0, 0)
-            AddHandler myBox.Controls.Item(senderLink.Name.ToString).ContextMenuStrip.Closing, AddressOf PluginOptionsClicked
+            myBox.Controls.Item(senderLink.Name).ContextMenuStrip = myBoxContextMenuStrip
+            myBox.Controls.Item(senderLink.Name).ContextMenuStrip.Show(myBox.Controls.Item(senderLink.Name), 0, 0)
+            AddHandler myBox.Controls.Item(senderLink.Name).ContextMenuStrip.Closing, AddressOf PluginOptionsClicked
         Catch ex As Exception
             ehrrRecord("WPPLOPCL")
         End Try
@@ -357,7 +355,7 @@ Partial Public Class WIPE_PROGRAM
             senderCheckBox.BackColor = lineColorInMegaList
             ' Position 4 skips "chk". The rest matches the suffix of the "calc" label, so the
             ' checkbox and its size label highlight as one row.
-            Dim calcName As String = Mid(senderCheckBox.Name.ToString, 4, Len(senderCheckBox.Name.ToString))
+            Dim calcName As String = Mid(senderCheckBox.Name, 4, Len(senderCheckBox.Name))
             Dim lblCalc As Label = myBox.Controls.Item("calc" & calcName)
             lblCalc.BackColor = lineColorInMegaList
         Catch ex As Exception
@@ -372,7 +370,7 @@ Partial Public Class WIPE_PROGRAM
             If ignoreMouseMove = getUnixTime(Date.Now) Then Exit Sub
             Dim senderCheckBox As CheckBox = sender
             senderCheckBox.BackColor = Color.Transparent
-            Dim calcName As String = Mid(senderCheckBox.Name.ToString, 4, Len(senderCheckBox.Name.ToString))
+            Dim calcName As String = Mid(senderCheckBox.Name, 4, Len(senderCheckBox.Name))
             Dim lblCalc As Label = myBox.Controls.Item("calc" & calcName)
             lblCalc.BackColor = Color.Transparent
         Catch ex As Exception
@@ -385,7 +383,7 @@ Partial Public Class WIPE_PROGRAM
             Dim senderLabel As Label = sender
             senderLabel.BackColor = lineColorInMegaList
             ' Position 5 skips "calc", leaving the suffix shared with the "chk" checkbox.
-            Dim calcName As String = Mid(senderLabel.Name.ToString, 5, Len(senderLabel.Name.ToString))
+            Dim calcName As String = Mid(senderLabel.Name, 5, Len(senderLabel.Name))
             Dim chkCalc As CheckBox = myBox.Controls.Item("chk" & calcName)
             chkCalc.BackColor = lineColorInMegaList
         Catch ex As Exception
@@ -397,7 +395,7 @@ Partial Public Class WIPE_PROGRAM
         Try
             Dim senderLabel As Label = sender
             senderLabel.BackColor = Color.Transparent
-            Dim calcName As String = Mid(senderLabel.Name.ToString, 5, Len(senderLabel.Name.ToString))
+            Dim calcName As String = Mid(senderLabel.Name, 5, Len(senderLabel.Name))
             Dim chkCalc As CheckBox = myBox.Controls.Item("chk" & calcName)
             chkCalc.BackColor = Color.Transparent
         Catch ex As Exception
@@ -409,7 +407,7 @@ Partial Public Class WIPE_PROGRAM
         Try
             Dim senderCheckBox As CheckBox = sender
             senderCheckBox.Enabled = False
-            Dim restOfName As String = Mid(senderCheckBox.Name.ToString, 4, Len(senderCheckBox.Name.ToString))
+            Dim restOfName As String = Mid(senderCheckBox.Name, 4, Len(senderCheckBox.Name))
             ' The plugin ID keeps its ".ini" inside control names, so splitting on ".ini"
             ' separates the file name from the item number. For example, "foo.ini3" gives ("foo",
             ' "3"). This holds only while ".ini" appears once in the file name.

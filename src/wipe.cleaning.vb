@@ -9,7 +9,6 @@ Partial Public Class WIPE_PROGRAM
         'Create the expresscalc on the main window
 
         Dim nplugins As Integer = Int(ReadINI("INFO", "RECORDS", appSettsFolder & "\installed.ini", "0"))
-        Dim plugincount As Integer = 0
         Dim i As Integer
         Try
             ' The first pass marks every item label "..." before any estimate starts. A label that

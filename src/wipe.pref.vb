@@ -26,7 +26,7 @@ Partial Public Class WIPE_PROGRAM
         ' COUNT includes blank items that were not written, and the load skips blank slots. Only
         ' slots 1 to COUNT are read back, so higher numbered entries from a longer earlier list
         ' are ignored.
-        saveSet("CUSTOM-ITEMS", "COUNT", Int(customItems.Items.Count))
+        saveSet("CUSTOM-ITEMS", "COUNT", customItems.Items.Count)
     End Sub
 
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
@@ -486,7 +486,7 @@ Partial Public Class WIPE_PROGRAM
             If Len(closeTheseApps.Items(i).ToString) > 0 Then saveSet("CLOSE-LIST-ITEMS", j.ToString, closeTheseApps.Items(i).ToString)
         Next
         ' Same rule as the custom items: COUNT bounds what loadCloseListItems reads back.
-        saveSet("CLOSE-LIST-ITEMS", "COUNT", Int(closeTheseApps.Items.Count))
+        saveSet("CLOSE-LIST-ITEMS", "COUNT", closeTheseApps.Items.Count)
     End Sub
 
     Private Sub ListBox3_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListBox3.SelectedIndexChanged
