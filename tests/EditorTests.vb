@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.IO.Packaging
 
 ''' <summary>
-''' The Plugin editor's jobs, through its own handlers; where a file dialog blocks, the step behind
+''' The Plugin editor, through its own handlers; where a file dialog blocks, the step behind
 ''' it.
 ''' </summary>
 Public Class EditorTests
